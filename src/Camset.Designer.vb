@@ -1,0 +1,52 @@
+Partial Class Camset
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SerialPort As System.IO.Ports.SerialPort
+    Friend WithEvents SaveDialog As SaveFileDialog
+    Friend WithEvents OpenDialog As OpenFileDialog
+    Friend WithEvents UsbReadTimer As System.Windows.Forms.Timer
+    Friend WithEvents KeyboardControlTimer As System.Windows.Forms.Timer
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents StatusReceive As System.Windows.Forms.StatusStrip
+    Friend WithEvents StatusTransmit As System.Windows.Forms.StatusStrip
+    Friend WithEvents ReceiveStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TransmitStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents KalatelWheelTimer As System.Windows.Forms.Timer
+    Friend WithEvents CamsetActivePanel As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents BoschLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents ShowVideoButton As System.Windows.Forms.Button
+    Friend WithEvents DisconnectIPDeviceButton As System.Windows.Forms.Button
+    Friend WithEvents CurrentIPAddressText As System.Windows.Forms.TextBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents MicModelList As System.Windows.Forms.ComboBox
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents CommPortList As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents CamsetBaudRateList As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ProtocolList As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ConfigureMicCommsButton As System.Windows.Forms.Button
+    Friend WithEvents CurrentAddress As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox46 As System.Windows.Forms.GroupBox
+    Friend WithEvents BootMessage As System.Windows.Forms.TextBox
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PreferencesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ResetMICToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetUniversalCamSetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StandardControlsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PTZControlsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ProgramMICToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PresetsAndToursToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetupsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QuickStartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents GeneralControlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CameraModuleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
