@@ -232,10 +232,10 @@ PortError:
 
     Public Sub Delay(ByVal mSec As Integer)
         Dim dblSecs As Double
-        dblSecs = Timer
+        dblSecs = DateAndTime.Timer
         ' Timer counts seconds, so 500 ms waits until the start value + 0.5. DoEvents keeps events
         ' running meanwhile.
-        Do While Timer < dblSecs + mSec / 1000
+        Do While DateAndTime.Timer < dblSecs + mSec / 1000
             Application.DoEvents()
         Loop
     End Sub

@@ -575,11 +575,11 @@ Public Class FV_MIC_400
             ' after this returns True, never from an earlier command.
             ResponseSaved = False
             Response = ""
-            StartTime = Timer
+            StartTime = DateAndTime.Timer
 
             ' DoEvents lets the serial receive handler and button clicks run during the wait. This
             ' is how CancelCommsTest can set TestCancelled in the middle of a test.
-            Do Until ResponseSaved = True Or Timer >= (StartTime + (WaitmS / 1000))
+            Do Until ResponseSaved = True Or DateAndTime.Timer >= (StartTime + (WaitmS / 1000))
 
                 Application.DoEvents()
 
@@ -592,9 +592,9 @@ Public Class FV_MIC_400
         Else
 
             'run a delay
-            StartTime = Timer
+            StartTime = DateAndTime.Timer
 
-            Do Until Timer >= (StartTime + 0.05)
+            Do Until DateAndTime.Timer >= (StartTime + 0.05)
 
                 Application.DoEvents()
 

@@ -431,16 +431,16 @@ Module FV_MIC_500_Module
         ''' lets CancelCommsTest stop a running loop.
         ''' </summary>
         Public Function WaitForResponse(ByVal WaitmS As Integer, ByVal Command As String) As Boolean
-            Dim StartTime As Double = Timer
+            Dim StartTime As Double = DateAndTime.Timer
             ' In two-wire mode no reply is looked for. The wait is always about 50 ms whatever
             ' WaitmS says, and the function ends with the default False. Every caller that parses
             ' a reply therefore does nothing in this mode.
             If CamsetSettings.TwoWire.Checked Then
-                While Timer < StartTime + 0.05
+                While DateAndTime.Timer < StartTime + 0.05
                     Application.DoEvents()
                 End While
             Else
-                While Timer < StartTime + (WaitmS / 1000)
+                While DateAndTime.Timer < StartTime + (WaitmS / 1000)
                     Application.DoEvents()
                     ' A saved reply with a different command letter is not taken. It stays saved
                     ' until the next line feed clears it.

@@ -386,9 +386,9 @@ Dim TiltSpeed As Integer
 
         Response = ""
 
-        StartTime = Timer
+        StartTime = DateAndTime.Timer
         ' Timer counts seconds since midnight, so WaitmS is converted: 500 becomes 0.5 s.
-        Do Until Len(Response) >= NumberOfBytes Or Timer >= StartTime + (WaitmS / 1000)
+        Do Until Len(Response) >= NumberOfBytes Or DateAndTime.Timer >= StartTime + (WaitmS / 1000)
             ' DoEvents lets queued UI events run inside the wait, so other handlers can run and
             ' transmit before this returns.
             Application.DoEvents()

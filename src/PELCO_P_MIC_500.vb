@@ -285,10 +285,10 @@ Module Pelco_P_MIC_500_Module
                 ' Response is cleared before waiting, so anything received before this call is
                 ' dropped.
                 Response = ""
-                TimeIn = Timer
+                TimeIn = DateAndTime.Timer
                 ' Timer counts seconds as a Double, so WaitmS is divided by 1000. For example, 200
                 ' gives a 0.2 s window.
-                Do Until Len(Response) >= NumberOfBytes Or Timer >= TimeIn + (WaitmS / 1000)
+                Do Until Len(Response) >= NumberOfBytes Or DateAndTime.Timer >= TimeIn + (WaitmS / 1000)
                     Application.DoEvents()
                 Loop
                 ' On success the raw reply is shown on the status label as comma-separated hex,
@@ -305,8 +305,8 @@ Module Pelco_P_MIC_500_Module
             Else
                 ' In two-wire mode there is no reply to collect. It just pauses 50 ms and returns
                 ' the default False.
-                TimeIn = Timer
-                Do Until Timer >= TimeIn + 0.05
+                TimeIn = DateAndTime.Timer
+                Do Until DateAndTime.Timer >= TimeIn + 0.05
                     Application.DoEvents()
                 Loop
             End If

@@ -431,8 +431,8 @@ Public Class Panasonic_MIC_400
         ' Any partial reply already collected is discarded here, so after the wait Response holds
         ' only bytes that arrived after this line.
         Response = ""
-        TimeNow = Timer
-        Do While Len(Response) < NumberOfBytes And Timer < TimeNow + (WaitmS / 1000)
+        TimeNow = DateAndTime.Timer
+        Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < TimeNow + (WaitmS / 1000)
             ' DoEvents lets other UI handlers run. A command started from one of them also calls
             ' WaitForResponse, which clears Response and resets DataResponse before this loop
             ' ends.

@@ -449,11 +449,11 @@ Module Pelco_D_MIC_412_Module
                 ' Clearing Response here means the length test counts only bytes that arrive from
                 ' this point on.
                 Response = ""
-                StartTime = Timer
+                StartTime = DateAndTime.Timer
                 ' Response fills in the background through ReceiveData while this loop spins.
                 ' DoEvents also lets UI handlers such as CancelCommsTest run meanwhile. Timer
                 ' counts seconds, so WaitmS is divided by 1000.
-                Do While Len(Response) < NumberOfBytes And Timer < (StartTime + WaitmS / 1000) 'wiat for all of the response bytes to arrive or until WaitmS has elapsed.
+                Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < (StartTime + WaitmS / 1000) 'wiat for all of the response bytes to arrive or until WaitmS has elapsed.
                     System.Windows.Forms.Application.DoEvents()
                 Loop
                 ' Both too many and too few bytes count as failure, so one extra byte turns an
@@ -468,8 +468,8 @@ Module Pelco_D_MIC_412_Module
                     WaitForResponse = False
                 End If
             Else
-                StartTime = Timer
-                Do While Timer < (StartTime + (0.05)) 'wait 50mS to allow the mic to do whatever it is doing
+                StartTime = DateAndTime.Timer
+                Do While DateAndTime.Timer < (StartTime + (0.05)) 'wait 50mS to allow the mic to do whatever it is doing
                     System.Windows.Forms.Application.DoEvents()
                 Loop
             End If

@@ -494,10 +494,10 @@ Module Pelco_D_MIC_500_Module
                 ' Response is cleared after Send has already transmitted, so only bytes parsed
                 ' from this point onward count toward the reply.
                 Response = ""
-                StartTime = Timer
+                StartTime = DateAndTime.Timer
 
                 ' wait until the reply is complete or the time is up
-                While Len(Response) < NumberOfBytes And Timer < StartTime + WaitmS / 1000
+                While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartTime + WaitmS / 1000
                     Application.DoEvents()
                 End While
 
@@ -520,8 +520,8 @@ Module Pelco_D_MIC_500_Module
                 ' In two-wire mode no reply is read. The method only pauses 50 ms and returns its
                 ' default value of False, so every caller that branches on Send takes its failure
                 ' path.
-                StartTime = Timer
-                While Timer < StartTime + 0.05
+                StartTime = DateAndTime.Timer
+                While DateAndTime.Timer < StartTime + 0.05
                     Application.DoEvents()
                 End While
 

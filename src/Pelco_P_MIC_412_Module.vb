@@ -316,8 +316,8 @@ Module Pelco_P_MIC_412_Module
             'returns true as soon as we receive all the data
             If (CamsetSettings.TwoWire.Checked = False) Then
                 Response = ""
-                WaitTime = Timer
-                While Len(Response) < NumberOfBytes And Timer < WaitTime + WaitmS / 1000
+                WaitTime = DateAndTime.Timer
+                While Len(Response) < NumberOfBytes And DateAndTime.Timer < WaitTime + WaitmS / 1000
                     ' DoEvents keeps the forms responsive and lets queued events run while
                     ' waiting.
                     Application.DoEvents()
@@ -335,8 +335,8 @@ Module Pelco_P_MIC_412_Module
                 End If
             Else
                 ' In two-wire mode no reply is awaited; the method only pauses 50 ms.
-                WaitTime = Timer
-                While Timer < WaitTime + 0.05
+                WaitTime = DateAndTime.Timer
+                While DateAndTime.Timer < WaitTime + 0.05
                     Application.DoEvents()
                 End While
             End If

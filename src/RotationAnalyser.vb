@@ -128,12 +128,12 @@ Public Class RotationAnalyser
         Else
             'Capture the test data
             MICTesterStatusBarLabel.Text = "Capturing Data"
-            Dim Start As Double = Timer
+            Dim Start As Double = DateAndTime.Timer
             ' Duration is in seconds, matching Timer, which counts seconds since midnight.
             ' Application.DoEvents below is what lets a Stop click clear RunPotTest and end the
             ' loop.
             While Camset.RunPotTest And _
-                  Timer < Start + Duration
+                  DateAndTime.Timer < Start + Duration
 
                 'Get the test data
                 Camset.Protocol.PotTest()
@@ -328,6 +328,7 @@ StopTest:
     ''' </summary>
     Sub PlotPWMvReadingGraph()
         Dim myCurve As ZedGraph.LineItem
+        Dim Repeats As Integer
 
         'Initialise graph variables
         Dim MyPane As ZedGraph.GraphPane = RotationAnalyserGraph.GraphPane
@@ -486,6 +487,7 @@ StopTest:
 
     Sub PlotPWMvPositionGraph()
         Dim curve As ZedGraph.LineItem
+        Dim Repeats As Integer
 
         'Initialise graph variables
         Dim MyPane As ZedGraph.GraphPane = RotationAnalyserGraph.GraphPane

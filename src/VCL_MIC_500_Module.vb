@@ -260,8 +260,8 @@ Public Class VCL_MIC_500
 	Public Function WaitForResponse(ByVal WaitmS As Integer, ByVal NumberOfBytes As Byte) As Boolean
 		Dim Count As Integer
 		Response = ""
-		Dim StartTime As Double = Timer
-		Do While Len(Response) < NumberOfBytes And Timer < StartTime + WaitmS / 1000
+		Dim StartTime As Double = DateAndTime.Timer
+		Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartTime + WaitmS / 1000
 			' DoEvents keeps the form's message loop running during the wait.
 			System.Windows.Forms.Application.DoEvents()
 		Loop

@@ -313,8 +313,8 @@ Public Class Vicon_MIC_400
             ' call this straight after Send and read Response before sending again.
             ResponseSaved = False
             Response = ""
-            StartTime = Timer
-            Do Until ResponseSaved = True Or Timer >= StartTime + WaitmS / 1000
+            StartTime = DateAndTime.Timer
+            Do Until ResponseSaved = True Or DateAndTime.Timer >= StartTime + WaitmS / 1000
                 ' DoEvents keeps the message loop running during the wait. This is also where a
                 ' Cancel click can set TestCancelled.
                 Application.DoEvents()
@@ -323,8 +323,8 @@ Public Class Vicon_MIC_400
         Else
             ' In two-wire mode nothing is awaited. The call pauses 50 ms and falls out without a
             ' return value, which is False, so every caller takes its no-reply branch.
-            StartTime = Timer
-            Do Until Timer >= StartTime + 50 / 1000
+            StartTime = DateAndTime.Timer
+            Do Until DateAndTime.Timer >= StartTime + 50 / 1000
                 Application.DoEvents()
             Loop
         End If

@@ -471,8 +471,8 @@ Public Class Panasonic_MIC_412
         ' they were.
         Response = ""
 
-        MIC_Timer = Timer
-        Do While Len(Response) < NumberOfBytes And Timer < MIC_Timer + (WaitmS / 1000)
+        MIC_Timer = DateAndTime.Timer
+        Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < MIC_Timer + (WaitmS / 1000)
             ' DoEvents keeps the form responsive during the wait, so other buttons can be clicked
             ' and can call back into this class before this call returns.
             Application.DoEvents()
