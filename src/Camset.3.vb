@@ -123,7 +123,7 @@ Partial Public Class Camset
                         DeviceCount = DeviceCount + 1
                     Next Device
 
-                ElseIf CommPortList.SelectedItem.SubString(0, 3) = "COM" Then
+                Else
                     SerialPort.PortName = CommPortList.SelectedItem
                     ' If Open fails, for example because the port is busy, control jumps to
                     ' PortError. This handler stays active for the rest of the sub.

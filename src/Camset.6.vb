@@ -280,14 +280,18 @@ Partial Public Class Camset
         ' UseShellExecute is needed so the .chm opens in its registered viewer rather than being
         ' run as a program. If the file is missing, Process.Start throws.
         StartProcInfo.UseShellExecute = True
+        ' Mono's shell start opens no document, so on Linux the file is handed to xdg-open instead.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then StartProcInfo.Arguments = """" & StartProcInfo.FileName.Replace("\", "/") & """" : StartProcInfo.FileName = "xdg-open"
         Process.Start(StartProcInfo)
 
     End Sub
 
     Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
 
-        ' Process.Start hands the address to the shell, which opens it in the default browser.
-        Process.Start("http://products.vendor.example/camset/updates")
+        ' Process.Start hands the address to the shell, which opens it in the default browser. Mono's
+        ' shell start does not, so on Linux the address is handed to xdg-open.
+        Dim UpdatesAddress As String = "http://products.vendor.example/camset/updates"
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", UpdatesAddress) Else Process.Start(UpdatesAddress)
 
     End Sub
 

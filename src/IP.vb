@@ -146,6 +146,37 @@ Module IP
 
 
     ''' <summary>
+    ''' Opens the device at IPString ("service:password@a.b.c.d" or a bare address), keeps its serial
+    ''' setup in CurrentIPSettings for CloseIPConnection to write back, sets its port to transparent,
+    ''' full duplex, RS485 / 422 with Cam-set's port settings, and subscribes the receive callback.
+    ''' A failed read or write closes the client again and returns False.
+    ''' </summary>
+    Public Function CreateIPCommsLink(ByVal IPString As String) As Boolean
+
+        RCPDevice = New RcpClient(IPString, 0, 1)
+
+        If GetIPParameters() = False Then
+            RCPDevice.disconnect()
+            Return False
+        End If
+        CurrentIPSettings = TempIPSettings
+        CurrentIPSettings.IPString = IPString
+
+        ' App mode 255 (transparent), full duplex 0 and port mode 2 as SetupCommPort sends them
+        If SetupIPPort(CStr(Camset.SerialPort.BaudRate), CByte(Camset.SerialPort.StopBits), CStr(Camset.SerialPort.Parity), CByte(Camset.SerialPort.DataBits), 255, 0, 2) = False Then
+            RCPDevice.disconnect()
+            Return False
+        End If
+
+        RCPRxSubscribeID = RCPDevice.subscribeMessageCallback(AddressOf Camset.IPRxDataCallBack, 0)
+        CurrentIPSettings.Connected = True
+
+        Return True
+
+    End Function
+
+
+    ''' <summary>
     ''' Writes the serial settings held in CurrentIPSettings back while still connected, then drops
     ''' the receive subscription and the connection. Returns the result of the write, but the
     ''' connection is closed either way.

@@ -1,6 +1,6 @@
 Public Class IPDeviceList
 
-    Private Sub IPDeviceGridView_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub IPDeviceGridView_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles IPDeviceGridView.CellDoubleClick
 
         CurrentIPSettings.IPString = IPDeviceGridView.Rows(e.RowIndex).Cells(0).Value.ToString
 

@@ -74,6 +74,7 @@ Partial Class RotationAnalyser
         Me.GroupBox5.SuspendLayout()
         Me.GroupBox7.SuspendLayout()
         CType(Me.SpeedTrackBar, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SpeedTrackBar.Maximum = 100
         Me.GroupBox8.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
         Me.MICTesterStatusBar.SuspendLayout()
@@ -483,7 +484,6 @@ Partial Class RotationAnalyser
         Me.SpeedTrackBar.AutoSize = False
         Me.SpeedTrackBar.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.SpeedTrackBar.Location = New System.Drawing.Point(5, 15)
-        Me.SpeedTrackBar.Maximum = 100
         Me.SpeedTrackBar.Minimum = 1
         Me.SpeedTrackBar.Name = "SpeedTrackBar"
         Me.SpeedTrackBar.Size = New System.Drawing.Size(125, 20)

@@ -59,6 +59,16 @@ Public Class Video
         End If
     End Sub
 
+    ''' <summary>
+    ''' Connects to the encoder at Address; the result comes back later through OnConnectResult,
+    ''' joined once however often the window is asked to connect.
+    ''' </summary>
+    Public Sub ConnectVideoStream(ByVal Address As String)
+        RemoveHandler DeviceConnector.ConnectResult, AddressOf OnConnectResult
+        AddHandler DeviceConnector.ConnectResult, AddressOf OnConnectResult
+        DeviceConnector.ConnectAsync(Address)
+    End Sub
+
     Private Sub Video_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' DeviceProxy is set on every connect result, but it is disconnected only when a stream
         ' was attached.
@@ -184,7 +194,7 @@ Public Class Video
 
     End Sub
 
-    Private Sub IPVideo_MouseAction(ByVal sender As Object, ByVal e As AxCameoLib._ICameoEvents_MouseActionEvent)
+    Private Sub IPVideo_MouseAction(ByVal sender As Object, ByVal e As AxCameoLib._ICameoEvents_MouseActionEvent) Handles IPVideo.MouseAction
         ' Cleared on every event so one wheel step causes one zoom, and the following event
         ' reaches the StopMic branch.
         WheelDirection = 0
