@@ -132,6 +132,8 @@ Partial Public Class Camset
                     StopComms = False
                     DefaultWait = 120
                     CommsConnection = 1
+                    ' Mono raises no DataReceived event, so on Linux the read timer polls the port.
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then UsbReadTimer.Enabled = True
 
                 End If
 

@@ -203,9 +203,9 @@ Public Class FV_MIC_400
     ''' </summary>
     Public Sub GoToPosition(ByVal NewPosition As MICPosition) Implements Control.GoToPosition
 
-        Data = "N" & Mid(IntToHex(NewPosition.PanPos), 1, 3)
-        Data = Data & Mid(IntToHex(NewPosition.TiltPos), 1, 3)
-        Data = Data & Mid(IntToHex(NewPosition.ZoomPos), 1, 3)
+        Data = "N" & Mid(IntToHex(NewPosition.PanPos), 2, 3)
+        Data = Data & Mid(IntToHex(NewPosition.TiltPos), 2, 3)
+        Data = Data & Mid(IntToHex(NewPosition.ZoomPos), 2, 3)
         ' Three zero digits complete the fixed command length.
         Data = Data + "000"
 

@@ -201,9 +201,9 @@ Module FV_MIC_412_Module
 
             ' Only the first three characters of each IntToHex result are sent, in the order pan,
             ' tilt, zoom, followed by a fixed "000".
-            Data = "N" & Mid(IntToHex(NewPosition.PanPos), 1, 3)
-            Data = Data & Mid(IntToHex(NewPosition.TiltPos), 1, 3)
-            Data = Data & Mid(IntToHex(NewPosition.ZoomPos), 1, 3) & "000"
+            Data = "N" & Mid(IntToHex(NewPosition.PanPos), 2, 3)
+            Data = Data & Mid(IntToHex(NewPosition.TiltPos), 2, 3)
+            Data = Data & Mid(IntToHex(NewPosition.ZoomPos), 2, 3) & "000"
             Send(Data)
             WaitForResponse(CAMERA_COMMAND_PRESET10)
 

@@ -1440,7 +1440,7 @@ Module FV_MIC_500_Module
             Dim ProtocolByte As Byte = 0
             Data = "#"
             Select Case Protocol
-                Case "QUARIMEX" : ProtocolByte = 1
+                Case "FV" : ProtocolByte = 1
                 Case "Bosch" : ProtocolByte = 2
                 Case "Pelco D" : ProtocolByte = 3
                 Case "Pelco P" : ProtocolByte = 4

@@ -452,12 +452,12 @@ RMERR:
     End Sub
 
     ''' <summary>
-    ''' Returns "" unless the manual security option is checked, including when a code was generated
-    ''' from a serial.
+    ''' Returns "" unless the manual security option or the serial option (whose generated code is
+    ''' in the same box) is checked.
     ''' </summary>
     Public Function GetSecurityCode() As String
         GetSecurityCode = ""
-        If m_ctlUseSecurity.Checked Then GetSecurityCode = m_ctlSecurityText.Text
+        If m_ctlUseSecurity.Checked Or m_ctlUseSerial.Checked Then GetSecurityCode = m_ctlSecurityText.Text
     End Function
 
     Public Function IsHighSpeed() As Boolean

@@ -197,9 +197,9 @@ Module Mirilio_MIC_400_Module
         ''' </summary>
         Public Sub GoToPosition(ByVal NewPosition As MICPosition) Implements Control.GoToPosition
 
-            Data = "N" & Mid(Utils.IntToHex(NewPosition.PanPos), 1, 3)
-            Data = Data & Mid(Utils.IntToHex(NewPosition.TiltPos), 1, 3)
-            Data = Data & Mid(Utils.IntToHex(NewPosition.ZoomPos), 1, 3) & "000"
+            Data = "N" & Mid(Utils.IntToHex(NewPosition.PanPos), 2, 3)
+            Data = Data & Mid(Utils.IntToHex(NewPosition.TiltPos), 2, 3)
+            Data = Data & Mid(Utils.IntToHex(NewPosition.ZoomPos), 2, 3) & "000"
             Send(Data)
             WaitForResponse(250)
 

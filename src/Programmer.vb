@@ -2,8 +2,7 @@
 ''' Firmware upload and security code setting through the MIC's boot loader, driven from the
 ''' MICProgrammer page. Each request is one ASCII line ending in CR, sent through
 ''' Communications.Transmit; each answer (READY, OK, ER) is one line that comes back byte by byte
-''' through ReceiveData while Camset.IncomingDataFor is Camset.ProgrammerReceive. The whole
-''' exchange is written down in notes/programmer-exchange.md.
+''' through ReceiveData while Camset.IncomingDataFor is Camset.ProgrammerReceive.
 ''' </summary>
 Module Programmer
 
@@ -122,11 +121,12 @@ Module Programmer
 
     ''' <summary>
     ''' Called by Camset.GotData for each byte while IncomingDataFor is ProgrammerReceive. A CR or
-    ''' LF ends a line; the last non-empty line is the answer SendCommand waits for.
+    ''' LF ends a line; the last READY, OK or ER line is the answer SendCommand waits for. Other
+    ''' lines, such as the boot text after a restart, are not answers.
     ''' </summary>
     Public Sub ReceiveData(ByVal Data As Byte)
         If Data = 13 Or Data = 10 Then
-            If Len(ReceivedLine) > 0 Then
+            If ReceivedLine = "READY" Or ReceivedLine = "OK" Or ReceivedLine = "ER" Then
                 Answer = ReceivedLine
                 AnswerSaved = True
             End If

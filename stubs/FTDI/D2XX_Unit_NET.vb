@@ -46,8 +46,9 @@ Module D2XX_Unit_NET
         Public Rts As Boolean
     End Class
 
-    ' The adapters present, read once from the environment. A handle is the adapter's index + 1.
-    Private Adapters As List(Of Adapter) = ReadAdapters()
+    ' The adapters present, read from the environment each time the port list is refreshed. A
+    ' handle is the adapter's index + 1.
+    Private Adapters As New List(Of Adapter)
 
     ' The driver writes into the caller's buffer through the address of its first element.
     Private Declare Function CopyMemory Lib "msvcrt" Alias "memcpy" (ByRef Dest As Byte, ByVal Source() As Byte, ByVal Count As IntPtr) As IntPtr
@@ -81,6 +82,7 @@ Module D2XX_Unit_NET
         Dim Device As FT_DEVICE_LIST
         Dim Index As Integer
 
+        Adapters = ReadAdapters()
         GetFTDeviceCount()
         FT_DeviceList.Clear()
         For Index = 0 To FT_Device_Count - 1

@@ -1,0 +1,107 @@
+' STAND-IN: the link end of one pan/tilt/zoom camera (MIC). It listens on 127.0.0.1 at the port
+' given as the first argument (the second, optional, is the camera's address, 1 when left out)
+' and takes any number of TCP connections, one after another or at the same time: the serial
+' port (a pty joined by socat, see stubs/serial/start-serial.sh), the USB adapter stand-in and
+' the IP encoder stand-in each connect here. All of them reach the same camera (module Camera).
+' On each connection a line feed starts an FV frame; bytes outside frames make lines ending in a
+' carriage return, which go to the camera's boot loader or setup menu. Answers go back on the
+' connection the request came in on.
+' Start: mono CameraStandIn.exe 4001 [address]
+Module Program
+
+    Sub Main(ByVal Args() As String)
+        Dim Listener As Net.Sockets.TcpListener
+        Dim Client As Net.Sockets.TcpClient
+        Dim Reader As Threading.Thread
+
+        If Args.Length < 1 Then
+            Console.WriteLine("Usage: mono CameraStandIn.exe port [address]")
+            Exit Sub
+        End If
+
+        If Args.Length > 1 Then
+            Camera.Start(CInt(Args(1)))
+        Else
+            Camera.Start(1)
+        End If
+
+        Listener = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, CInt(Args(0)))
+        Listener.Start()
+        Console.WriteLine("Camera stand-in at address " & Camera.Address() & " on 127.0.0.1:" & Args(0))
+
+        Do
+            Client = Listener.AcceptTcpClient()
+            Reader = New Threading.Thread(AddressOf Serve)
+            Reader.IsBackground = True
+            Reader.Start(Client)
+        Loop
+
+    End Sub
+
+    ''' <summary>
+    ''' Reads one connection byte by byte until it closes. A frame is complete when it holds the
+    ''' number of bytes its length field (characters 4 and 5) gives; a line ends at a carriage
+    ''' return. A line feed always starts a new frame, whatever came before it.
+    ''' </summary>
+    Private Sub Serve(ByVal State As Object)
+        Dim Client As Net.Sockets.TcpClient = State
+        Dim Link As Net.Sockets.NetworkStream = Client.GetStream()
+        Dim Received As Integer
+        Dim Frame As String = ""
+        Dim FrameLength As Integer
+        Dim Line As String = ""
+
+        Console.WriteLine("Connection from " & Client.Client.RemoteEndPoint.ToString())
+
+        Try
+            Do
+                Received = Link.ReadByte()
+                If Received = -1 Then Exit Do
+
+                If Received = 10 Then
+                    Frame = ChrW(10)
+                    FrameLength = 0
+                ElseIf Frame <> "" Then
+                    Frame = Frame & ChrW(Received)
+                    If Len(Frame) = 5 Then
+                        FrameLength = Camera.HexValue(Mid(Frame, 4, 2))
+                        ' The shortest frame has a one-character command.
+                        If FrameLength < 8 Then Frame = ""
+                    ElseIf Len(Frame) = FrameLength Then
+                        Answer(Link, Camera.HandleFrame(Frame))
+                        Frame = ""
+                    End If
+                ElseIf Received = 13 Then
+                    Answer(Link, Camera.HandleLine(Line))
+                    Line = ""
+                ElseIf Len(Line) < 300 Then
+                    Line = Line & ChrW(Received)
+                End If
+            Loop
+        Catch Failure As IO.IOException
+            ' The other end went away; the camera stays as it is for the next connection.
+        End Try
+
+        Console.WriteLine("Connection closed")
+        Client.Close()
+
+    End Sub
+
+    ''' <summary>
+    ''' Sends the camera's answer, one byte per character (characters 0 to 255).
+    ''' </summary>
+    Private Sub Answer(ByVal Link As Net.Sockets.NetworkStream, ByVal Text As String)
+        Dim Bytes(Len(Text) - 1) As Byte
+        Dim Index As Integer
+
+        If Text = "" Then Exit Sub
+
+        For Index = 0 To Len(Text) - 1
+            Bytes(Index) = AscW(Text.Chars(Index)) And 255
+        Next
+
+        Link.Write(Bytes, 0, Bytes.Length)
+
+    End Sub
+
+End Module
