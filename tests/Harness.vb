@@ -19,6 +19,8 @@ Public Module Harness
     Public Const CameraAddress As Integer = 1
 
     Public CameraPort As Integer
+    ' The pages the main window held when it was first shown
+    Public ShownAtStart As List(Of Form)
     Private App As StartedApplication
     Private ReadOnly Started As New ManualResetEvent(False)
     Private ReadOnly Helpers As New List(Of Process)
@@ -38,7 +40,10 @@ Public Module Harness
 
         Protected Overrides Sub OnCreateMainForm()
             MyBase.OnCreateMainForm()
-            AddHandler MainForm.Shown, Sub() Started.Set()
+            AddHandler MainForm.Shown, Sub()
+                                           ShownAtStart = CType(MainForm, Camset).CamsetActivePanel.Controls.Cast(Of Form)().ToList()
+                                           Started.Set()
+                                       End Sub
         End Sub
 
         Protected Overrides Function OnInitialize(ByVal commandLineArgs As ObjectModel.ReadOnlyCollection(Of String)) As Boolean
