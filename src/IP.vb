@@ -185,7 +185,9 @@ Module IP
 
         Dim RetStatus As Boolean
 
-        RetStatus = IP.SetupIPPort(CurrentIPSettings.BaudRate, CurrentIPSettings.StopBits, CurrentIPSettings.ParityString, CurrentIPSettings.DataBits, CurrentIPSettings.SerialPortAppMode, CurrentIPSettings.HalfDuplexMode, CurrentIPSettings.SerialPortMode)
+        ' SetupIPPort takes the parity as the serial port's number (None 0, Odd 1, Even 2), and the
+        ' device numbers it None 0, Even 1, Odd 2.
+        RetStatus = IP.SetupIPPort(CurrentIPSettings.BaudRate, CurrentIPSettings.StopBits, Choose(CurrentIPSettings.Parity + 1, "0", "2", "1"), CurrentIPSettings.DataBits, CurrentIPSettings.SerialPortAppMode, CurrentIPSettings.HalfDuplexMode, CurrentIPSettings.SerialPortMode)
         RCPDevice.unsubscribeMessageCallback(RCPRxSubscribeID)
         Camset.Delay(1000)
         RCPDevice.disconnect()

@@ -118,6 +118,8 @@ Public Module Harness
         Camera.BeginOutputReadLine()
         Helpers.Add(Camera)
         WaitForPort(CameraPort)
+        ' A link left behind by an earlier run that was killed would be taken for this one.
+        File.Delete(SerialPortName)
         Helpers.Add(Process.Start(New ProcessStartInfo(Path.Combine(RepoRoot, "stubs/serial/start-serial.sh"), SerialPortName & " " & CameraPort) With {.UseShellExecute = False}))
         Dim Waited As Integer
         Do Until File.Exists(SerialPortName) Or Waited > 100
@@ -175,18 +177,18 @@ Public Module Harness
     ''' queue until a modal form is up, and get that form.
     ''' </summary>
     Public Sub InNextDialog(ByVal Steps As Action(Of Form))
+        ' A timer looks for the dialog, so that the program's own waits (DoEvents loops) run on
+        ' meanwhile; a dialog that is already open is not taken for it.
+        Dim Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(Open) Open.Modal And Open.Visible).ToList()
         Dim Until As Date = Now.AddSeconds(20)
-        Dim Attempt As Action = Nothing
-        Attempt = Sub()
-                      Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Modal And Open.Visible)
-                      If Dialog IsNot Nothing Then
-                          Steps(Dialog)
-                      ElseIf Now < Until Then
-                          Thread.Sleep(5)
-                          App.Window.BeginInvoke(Attempt)
-                      End If
-                  End Sub
-        App.Window.BeginInvoke(Attempt)
+        Dim Poll As New Windows.Forms.Timer With {.Interval = 20}
+
+        AddHandler Poll.Tick, Sub()
+                                  Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Modal And Open.Visible And Not Before.Contains(Open))
+                                  If Dialog IsNot Nothing Or Now > Until Then Poll.Dispose()
+                                  If Dialog IsNot Nothing Then Steps(Dialog)
+                              End Sub
+        Poll.Start()
     End Sub
 
     ''' <summary>
@@ -203,6 +205,7 @@ Public Module Harness
             Catch ex As Exception
             End Try
         Next
+        File.Delete(SerialPortName)
     End Sub
 
     Private Sub WaitForPort(ByVal Port As Integer)
