@@ -473,7 +473,20 @@ No_File:
 
   Private Sub SetCurrentSettingsToMultipleMICsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SetCurrentSettingsToMultipleMICsButton.Click
     Me.Enabled = False ' Disable this form while launching the multiple mic load dialog.
-    Default_Multiple_MICs.ShowDialog()
+    If Environment.OSVersion.Platform = PlatformID.Unix Then
+      ' Mono's modal loop disables every page shown so far, and only settings whose controls are
+      ' enabled are sent, so on Linux the dialog runs modeless over the disabled main window.
+      Dim Dialog As Form = Default_Multiple_MICs
+      Camset.Enabled = False
+      Dialog.Show(Camset)
+      Do Until Dialog.IsDisposed
+        Application.DoEvents()
+        System.Threading.Thread.Sleep(10)
+      Loop
+      Camset.Enabled = True
+    Else
+      Default_Multiple_MICs.ShowDialog()
+    End If
     Me.Enabled = True ' Enable it once the multiple mic form is killed
   End Sub
 

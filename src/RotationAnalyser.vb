@@ -1049,7 +1049,7 @@ StopTest:
                 AppendResultsToReport()
 
                 'Save the report contents to a file
-                RotationAnalyserReport.SaveFile(Camset.SaveDialog.FileName)
+                RotationAnalyserReport.SaveFile(Camset.SaveDialog.FileName, RichTextBoxStreamType.RichText)
                 ' Printing uses the shell "print" verb on the saved file. Any failure to start
                 ' that process goes to PrintError.
                 If MsgBox("Print results to default printer?", vbYesNo, "Print Results") = MsgBoxResult.Yes Then
@@ -1127,7 +1127,7 @@ PrintError:
         If Camset.SaveDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Error trapping covers only saving and printing, not building the report above.
             On Error GoTo SaveError
-            RotationAnalyserReport.SaveFile(Camset.SaveDialog.FileName)
+            RotationAnalyserReport.SaveFile(Camset.SaveDialog.FileName, RichTextBoxStreamType.RichText)
 
             If MsgBox("Print results to default printer?", vbYesNo, "Print Results") = MsgBoxResult.Yes Then
                 'Start a WINWORD printing process

@@ -35,8 +35,9 @@ Public Class Setup_Menu_Explorer
         Camset.SaveDialog.Title = "Save Setup Menu Comms"
 
         If Camset.SaveDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' SaveFile writes RTF, keeping the colours; .doc only names the file.
-            SetupMenuRichText.SaveFile(Camset.SaveDialog.FileName)
+            ' SaveFile writes RTF (named here, as Mono takes plain text for any name not ending .rtf),
+            ' keeping the colours; .doc only names the file.
+            SetupMenuRichText.SaveFile(Camset.SaveDialog.FileName, RichTextBoxStreamType.RichText)
         End If
     End Sub
 

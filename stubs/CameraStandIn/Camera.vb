@@ -165,6 +165,8 @@ Module Camera
                 Data = ""
 
             Case "t"
+                ' The pots read where the motors are now, not where the last tick left them.
+                Tick(Nothing)
                 Data = "0000" & MotorReading(PanRate) & HexText(Int(Pan), 4) & "0000" & MotorReading(TiltRate) & HexText(Int(Tilt), 4) & HexText(Supply(), 4)
 
             Case "G"

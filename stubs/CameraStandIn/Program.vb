@@ -4,8 +4,9 @@
 ' port (a pty joined by socat, see stubs/serial/start-serial.sh), the USB adapter stand-in and
 ' the IP encoder stand-in each connect here. All of them reach the same camera (module Camera).
 ' On each connection a line feed starts an FV frame; bytes outside frames make lines ending in a
-' carriage return, which go to the camera's boot loader or setup menu. Answers go back on the
-' connection the request came in on.
+' carriage return, which go to the camera's boot loader or setup menu; they are also logged in hex
+' ("<- raw: "), so other protocols' frames can be seen. Answers go back on the connection the
+' request came in on.
 ' Start: mono CameraStandIn.exe 4001 [address]
 Module Program
 
@@ -50,6 +51,8 @@ Module Program
         Dim Frame As String = ""
         Dim FrameLength As Integer
         Dim Line As String = ""
+        Dim Raw As String = ""
+        Dim Foreign As Boolean
 
         Console.WriteLine("Connection from " & Client.Client.RemoteEndPoint.ToString())
 
@@ -57,6 +60,11 @@ Module Program
             Do
                 Received = Link.ReadByte()
                 If Received = -1 Then Exit Do
+                ' Bytes outside FV frames (another protocol's frames, loader and menu lines)
+                If Frame = "" And Received <> 10 Then
+                    Raw = Raw & Right("0" & Hex(Received), 2)
+                    If (Received < 32 Or Received > 126) And Received <> 13 Then Foreign = True
+                End If
 
                 If Received = 10 Then
                     Frame = ChrW(10)
@@ -76,6 +84,16 @@ Module Program
                     Line = ""
                 ElseIf Len(Line) < 300 Then
                     Line = Line & ChrW(Received)
+                End If
+
+                ' Logged in hex, one line for each burst that came in together. A burst with bytes
+                ' that are not text is another protocol's frame, so no loader or menu line goes on
+                ' from what came before it.
+                If Raw <> "" And Not Link.DataAvailable Then
+                    Console.WriteLine("<- raw: " & Raw)
+                    If Foreign Then Line = ""
+                    Raw = ""
+                    Foreign = False
                 End If
             Loop
         Catch Failure As IO.IOException
