@@ -78,7 +78,7 @@ Public Class PresetsTours
     End Sub
     Private Sub StartTourButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartTourButton.Click
 
-        If (IsNumeric(PatternTourNumberText.Text) And Len(PresetTourNumberText.Text) > 0) Then
+        If (IsNumeric(PresetTourNumberText.Text) And Len(PresetTourNumberText.Text) > 0) Then
             If (Val(PatternTourNumberText.Text)) <= 2 Then
                 Camset.Protocol.StartPresetTour(Val(PresetTourNumberText.Text))
             Else

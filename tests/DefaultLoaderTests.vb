@@ -117,7 +117,7 @@ Public Class DefaultLoaderTests
 
                       AnswerNextMessageBox("Cancel")
                       Forms.DefaultLoader.LoadFactoryDefaults.PerformClick()
-                      Assert.Equal(0, CameraLogCount("6W80"))
+                      Assert.Equal(0, CameraLoggedCount("6W80"))
 
                       AnswerNextMessageBox("OK")
                       Forms.DefaultLoader.LoadFactoryDefaults.PerformClick()
@@ -268,23 +268,5 @@ Public MustInherit Class DialogTestSteps
         Return CType(Page.Controls.Find(Name, True).Single(), T)
     End Function
 
-    ''' <summary>
-    ''' How many lines of the camera's log contain Text, after a fifth of a second for the lines
-    ''' on their way. The harness keeps the log to itself and only says whether a line came, so it
-    ''' is read here.
-    ''' </summary>
-    Protected Shared Function CameraLogCount(ByVal Text As String) As Integer
-        Dim Log As List(Of String) = CType(GetType(Harness).GetField("CameraLog", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), List(Of String))
-        Dim Until As Date = Now.AddSeconds(0.2)
-
-        Do
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop Until Now > Until
-
-        SyncLock Log
-            Return Log.FindAll(Function(Line) Line.Contains(Text)).Count
-        End SyncLock
-    End Function
 
 End Class

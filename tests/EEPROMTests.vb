@@ -60,8 +60,8 @@ Public Class EEPROMTests
                       Forms.EEPROMCopier.UploadEEPROMButton.PerformClick()
 
                       Assert.Equal("Mic reporting errors", ShownMessage)
-                      Assert.Equal(6, CameraLogCount("6^02000001ZZ"))
-                      Assert.Equal(0, CameraLogCount("6^03"))
+                      Assert.Equal(6, CameraLoggedCount("6^02000001ZZ"))
+                      Assert.Equal(0, CameraLoggedCount("6^03"))
                   End Sub)
     End Sub
 
@@ -81,7 +81,7 @@ Public Class EEPROMTests
 
                       Assert.Equal("MIC Software versions are not compatible.  Upload cancelled.", ShownMessage)
                       Assert.True(CameraLogged("-> YSTANDIN1.0"))
-                      Assert.Equal(0, CameraLogCount("6^02"))
+                      Assert.Equal(0, CameraLoggedCount("6^02"))
                   End Sub)
     End Sub
 

@@ -21,6 +21,8 @@ Public Module Harness
     Public CameraPort As Integer
     ' The pages the main window held when it was first shown
     Public ShownAtStart As List(Of Form)
+    ' Where the shared PTZ controls were then (pages take them in turn)
+    Public PtzControlsHostAtStart As Windows.Forms.Control
     Private App As StartedApplication
     Private ReadOnly Started As New ManualResetEvent(False)
     Private ReadOnly Helpers As New List(Of Process)
@@ -42,6 +44,7 @@ Public Module Harness
             MyBase.OnCreateMainForm()
             AddHandler MainForm.Shown, Sub()
                                            ShownAtStart = CType(MainForm, Camset).CamsetActivePanel.Controls.Cast(Of Form)().ToList()
+                                           PtzControlsHostAtStart = Forms.PTZControls.Parent
                                            Started.Set()
                                        End Sub
         End Sub
@@ -160,15 +163,37 @@ Public Module Harness
     ''' and says whether one came.
     ''' </summary>
     Public Function CameraLogged(ByVal Text As String) As Boolean
+        Return CameraLoggedLike(System.Text.RegularExpressions.Regex.Escape(Text))
+    End Function
+
+    ''' <summary>
+    ''' As CameraLogged, for a line that matches the regular expression Pattern.
+    ''' </summary>
+    Public Function CameraLoggedLike(ByVal Pattern As String) As Boolean
         Dim Until As Date = Now.AddSeconds(2)
         Do
             SyncLock CameraLog
-                If CameraLog.Exists(Function(Line) Line.Contains(Text)) Then Return True
+                If CameraLog.Exists(Function(Line) System.Text.RegularExpressions.Regex.IsMatch(Line, Pattern)) Then Return True
             End SyncLock
             Application.DoEvents()
             Thread.Sleep(10)
         Loop Until Now > Until
         Return False
+    End Function
+
+    ''' <summary>
+    ''' How many lines of the camera's log contain Text, once a fifth of a second has let lines on
+    ''' their way arrive.
+    ''' </summary>
+    Public Function CameraLoggedCount(ByVal Text As String) As Integer
+        Dim Until As Date = Now.AddSeconds(0.2)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop Until Now > Until
+        SyncLock CameraLog
+            Return CameraLog.FindAll(Function(Line) Line.Contains(Text)).Count
+        End SyncLock
     End Function
 
     ''' <summary>

@@ -253,18 +253,20 @@ Public Class IPTests
 
                           ClearCameraLog()
                           RaiseMouse(Picture, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, Middle.X, Middle.Y, 120))
-                          Assert.True(CameraLogged("6G20"))
+                          ' The protocol keeps the last direction bits of every axis in its motion byte,
+                          ' so only the bits that this move sets are known.
+                          Assert.True(CameraLoggedLike("6G[26AE][0145]"))
                           RaiseMouse(Picture, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, Middle.X, Middle.Y, 0))
-                          Assert.True(CameraLogged("6G00"))
+                          Assert.True(CameraLoggedLike("6G[048C][0145]"))
 
                           Dim Pointer As Drawing.Point = Picture.PointToScreen(New Drawing.Point(Middle.X + Picture.Width \ 4, Middle.Y - Picture.Height \ 4))
                           ClearCameraLog()
                           XDoTool("mousemove --sync " & Pointer.X & " " & Pointer.Y & " mousedown 1")
-                          Assert.True(CameraLogged("6G0B"))
+                          Assert.True(CameraLoggedLike("6G[048C]B"))
                           ' Letting go stops pan and tilt; the pan direction bit (right) stays in the frame.
                           ClearCameraLog()
                           XDoTool("mouseup 1")
-                          Assert.True(CameraLogged("6G01"))
+                          Assert.True(CameraLoggedLike("6G[048C]1"))
                       Finally
                           Forms.Video.Close()
                           LeaveEncoder()

@@ -222,19 +222,18 @@ Public Class RotationAnalyserTests
                       Forms.Camset.SwitchActiveForm(Pages.RotationalAnalyser)
                       With Forms.RotationAnalyser
                           .TestModeManualRadio.Checked = True
-                          ' Up: a run to the bottom end first (7 s), then the capture. Left and right
-                          ' runs start at once, but the page takes a left turn to raise the pan
-                          ' reading (a new pass where it falls) and the camera stand-in turns the
-                          ' other way round.
+                          ' Up: a run to the bottom end first (7 s), then the capture.
                           .DirectionUp.Checked = True
                           .Duration10s.Checked = True
                           .SpeedTrackBar.Value = 50
                           ClearCameraLog()
                           .RotationAnalyserStart.PerformClick()
 
-                          ' Down at full speed, then up at 50 % (tilt speed 7F), then stopped
-                          Assert.True(CameraLogged("<- 01126G0C"))
-                          Assert.True(CameraLogged("<- 01126G08"))
+                          ' Down at full speed, then up at 50 % (tilt speed 7F), then stopped. The
+                          ' protocol keeps the last pan and zoom direction bits, so only the tilt
+                          ' bits (on, down) of the motion byte are known.
+                          Assert.True(CameraLoggedLike("<- 01126G[0-9A-F][CD]"))
+                          Assert.True(CameraLoggedLike("<- 01126G[0-9A-F][89]"))
                           Assert.True(CameraLogged("-> t"))
                           Assert.True(CameraLogged("0000007F0087"))
                           Assert.Equal("Test Complete", .MICTesterStatusBarLabel.Text)

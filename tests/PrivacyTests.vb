@@ -38,7 +38,7 @@ Public Class PrivacyCalibrationTests
                       Assert.True(CameraLogged("<- 010C6A010A"))
                       Assert.True(CameraLogged("<- 010C6A2FFF"))
                       Assert.True(CameraLogged("6ME0"))
-                      Assert.Equal(48, CameraLogCount("<- 010C6A"))
+                      Assert.Equal(48, CameraLoggedCount("<- 010C6A"))
                       With Forms.Privacy3Calibration
                           Assert.Equal("FE", .PrivacyZoomAlignHorizLabel.Text)
                           Assert.Equal("0B", .PrivacyZoomAlignVertLabel.Text)
@@ -60,7 +60,7 @@ Public Class PrivacyCalibrationTests
                       Nudge(Forms.Privacy3Calibration.PrivacyZoomAlignLeftButton)
 
                       Assert.True(CameraLogged("<- 010C6A2A00"))
-                      Assert.Equal(1, CameraLogCount("<- 010C6A"))
+                      Assert.Equal(1, CameraLoggedCount("<- 010C6A"))
                       Assert.Equal("00", Forms.Privacy3Calibration.PrivacyZoomAlignHorizLabel.Text)
                   End Sub)
     End Sub
@@ -93,7 +93,7 @@ Public Class PrivacyCalibrationTests
                       Forms.PrivacyDirectCommands.PrivacySendCommandButton.PerformClick()
 
                       Assert.Equal("Byte 1 is invalid", ShownMessage)
-                      Assert.Equal(0, CameraLogCount("<- 010C6A"))
+                      Assert.Equal(0, CameraLoggedCount("<- 010C6A"))
                       Assert.True(Forms.PrivacyDirectCommands.PrivacySendCommandButton.Enabled)
                   End Sub)
     End Sub

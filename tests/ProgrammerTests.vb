@@ -69,7 +69,7 @@ Public Class ProgrammerTests
                       Assert.True(CameraLogged("<- CODE000000000000"))
                       Assert.True(CameraLogged("<- BAUD57600"))
                       For Each Record As String In Firmware
-                          Assert.Equal(1, CameraLogCount("<- " & Record))
+                          Assert.Equal(1, CameraLoggedCount("<- " & Record))
                       Next
                       Assert.True(CameraLogged("<- RUN"))
                       Assert.False(Page(Of ProgressBar)("m_ctlProgressBar").Visible)
@@ -96,8 +96,8 @@ Public Class ProgrammerTests
                           Assert.Contains("Security code rejected by MIC", Page(Of RichTextBox)("m_ctlStatusText").Text)
                           Assert.True(CameraLogged("<- CODE123456ABCDEF"))
                           Assert.True(CameraLogged("-> ER"))
-                          Assert.Equal(0, CameraLogCount("<- S"))
-                          Assert.Equal(0, CameraLogCount("<- RUN"))
+                          Assert.Equal(0, CameraLoggedCount("<- S"))
+                          Assert.Equal(0, CameraLoggedCount("<- RUN"))
                       Finally
                           UploadWithFixedCode(Filename)
                       End Try
@@ -131,9 +131,9 @@ Public Class ProgrammerTests
                           Upload()
 
                           Assert.Contains("Upload failed at record 2", Page(Of RichTextBox)("m_ctlStatusText").Text)
-                          Assert.Equal(3, CameraLogCount("<- " & Firmware(1).Replace("74", "75")))
-                          Assert.Equal(0, CameraLogCount("<- " & Firmware(2)))
-                          Assert.Equal(0, CameraLogCount("<- RUN"))
+                          Assert.Equal(3, CameraLoggedCount("<- " & Firmware(1).Replace("74", "75")))
+                          Assert.Equal(0, CameraLoggedCount("<- " & Firmware(2)))
+                          Assert.Equal(0, CameraLoggedCount("<- RUN"))
                           Assert.Equal(Camset.ProtocolClassReceive, Forms.Camset.IncomingDataFor)
                       Finally
                           UploadWithFixedCode(Good)
@@ -162,8 +162,8 @@ Public Class ProgrammerTests
                       Upload()
 
                       Assert.Contains("Upload complete", Page(Of RichTextBox)("m_ctlStatusText").Text)
-                      Assert.Equal(1, CameraLogCount("<- " & Firmware(0)))
-                      Assert.Equal(0, CameraLogCount("<- S00E00004F54484552"))
+                      Assert.Equal(1, CameraLoggedCount("<- " & Firmware(0)))
+                      Assert.Equal(0, CameraLoggedCount("<- S00E00004F54484552"))
                   End Sub)
     End Sub
 

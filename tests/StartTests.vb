@@ -7,7 +7,7 @@ Public Class StartTests
         OnProgram(Sub()
                       Assert.True(Forms.Camset.Visible)
                       Assert.Equal({CType(Forms.AuxQuickStart, Form)}, ShownAtStart)
-                      Assert.True(Forms.AuxQuickStart.PTZPanel.Controls.Contains(Forms.PTZControls))
+                      Assert.Same(Forms.AuxQuickStart.PTZPanel, PtzControlsHostAtStart)
                       Assert.Contains("FV", Forms.Camset.ProtocolList.Items.Cast(Of String)())
                   End Sub)
     End Sub

@@ -514,10 +514,12 @@ Module Camera
             TiltRate = 0
             If (Motion And 2) <> 0 Then
                 If (Image(Flags1) And 8) <> 0 Then Reverse = -1 Else Reverse = 1
-                If (Motion And 1) <> 0 Then PanRate = PanSpeed * CountsPerSpeed * Reverse Else PanRate = -PanSpeed * CountsPerSpeed * Reverse
+                ' The pan reading rises to the left and falls to the right, as the rotational
+                ' analyser reads it.
+                If (Motion And 1) <> 0 Then PanRate = -PanSpeed * CountsPerSpeed * Reverse Else PanRate = PanSpeed * CountsPerSpeed * Reverse
             ElseIf (Options And 1) <> 0 And PanTarget < 0 Then
                 ' Auto pan turns slowly to the right
-                PanRate = 32 * CountsPerSpeed
+                PanRate = -32 * CountsPerSpeed
             End If
             If (Motion And 8) <> 0 Then
                 If (Image(Flags1) And 16) <> 0 Then Reverse = -1 Else Reverse = 1

@@ -1,0 +1,96 @@
+Imports System.Windows.Forms
+Imports Universal_Camset
+
+''' <summary>
+''' With another protocol the write-only jobs send that protocol's frames over the serial port.
+''' The camera stand-in speaks only FV, so these tests look for the bytes it logs as "raw". The
+''' expected frames are built here by each protocol's frame rule.
+''' </summary>
+Public Class OtherProtocolTests
+    Inherits CameraControlTest
+
+    ''' <summary>
+    ''' Pelco D: FF, address, command 1, command 2, data 1, data 2, then the sum of the five bytes
+    ''' after FF, modulo 256.
+    ''' </summary>
+    Private Function PelcoD(ByVal Command1 As Integer, ByVal Command2 As Integer, ByVal Data1 As Integer, ByVal Data2 As Integer) As String
+        Return "<- raw: " & HexBytes(255, CameraAddress, Command1, Command2, Data1, Data2, (CameraAddress + Command1 + Command2 + Data1 + Data2) Mod 256)
+    End Function
+
+    ''' <summary>
+    ''' Bosch: 128 + the number of bytes after this one, the address less one in two 7-bit bytes,
+    ''' the data, then the sum of all bytes before, modulo 128.
+    ''' </summary>
+    Private Function Bosch(ByVal ParamArray Data() As Integer) As String
+        Dim Frame As New List(Of Integer) From {128 + Data.Length + 3, (CameraAddress - 1) \ 128, (CameraAddress - 1) Mod 128}
+        Frame.AddRange(Data)
+        Frame.Add(Frame.Sum() Mod 128)
+        Return "<- raw: " & HexBytes(Frame.ToArray())
+    End Function
+
+    Private Function HexBytes(ByVal ParamArray Values() As Integer) As String
+        Return String.Concat(Values.Select(Function(Value) Value.ToString("X2")))
+    End Function
+
+    <Fact>
+    Public Sub PelcoDPanAndWiperReachTheFarEndAsPelcoDFrames()
+        OnProgram(Sub()
+                      Prepare(Fv400, Pages.PTZ, "Pelco D")
+                      Press(Forms.PTZControls.LeftButton)
+                      ' Command 2 bit 2 pan left; pan speed 50% of 63 = 32
+                      Assert.True(CameraLogged(PelcoD(0, 4, 32, 0)))
+                      Release(Forms.PTZControls.LeftButton)
+                      Assert.True(CameraLogged(PelcoD(0, 0, 0, 0)))
+
+                      ' The wiper is auxiliary 5: command 9 sets an auxiliary
+                      ClickBox(Forms.AuxQuickStart.WiperCheck)
+                      Assert.True(CameraLogged(PelcoD(0, 9, 0, 5)))
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PelcoDReMapsAnAuxiliaryThroughPresets()
+        OnProgram(Sub()
+                      Prepare(Fv400, Pages.ReMapPelcoAux)
+                      Assert.False(Forms.ReMapPelcoAux.ReMapAuxSetButton.Enabled)
+
+                      Prepare(Fv400, Pages.PTZ, "Pelco D")
+                      Forms.Camset.ReMapPelcoAuxiliaryToolStripMenuItem.PerformClick()
+                      With Forms.ReMapPelcoAux
+                          .ReMapAuxNumberList.SelectedItem = "3"
+                          .ReMapAuxFunctionList.SelectedItem = "Wiper"
+                          .ReMapAuxSetButton.PerformClick()
+                      End With
+                      ' Learn preset (command 3) 31 twice, then the aux number and the function, each from 1
+                      Assert.True(CameraLogged(PelcoD(0, 3, 0, 31)))
+                      Assert.True(CameraLogged(PelcoD(0, 3, 0, 3)))
+                      Assert.True(CameraLogged(PelcoD(0, 3, 0, 5)))
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BoschPanAndAuxReachTheFarEndAsBoschFrames()
+        OnProgram(Sub()
+                      Prepare(Fv400, Pages.PTZ, "Bosch")
+                      Press(Forms.PTZControls.LeftButton)
+                      ' Manual control 5: normal zoom speed 70, pan speed 8 (50% of 15) x 8, pan left 2
+                      Assert.True(CameraLogged(Bosch(5, &H70, 8 * 8, 2)))
+                      Release(Forms.PTZControls.LeftButton)
+                      Assert.True(CameraLogged(Bosch(5, &H70, 0, 0)))
+
+                      With Forms.AuxQuickStart
+                          .AuxValueText.Text = "12"
+                          .AuxOnButton.PerformClick()
+                          ' Aux command 7, on 1, aux 12
+                          Assert.True(CameraLogged(Bosch(7, 1, 12)))
+                          .AuxOffButton.PerformClick()
+                          Assert.True(CameraLogged(Bosch(7, 2, 12)))
+
+                          .AuxValueText.Text = "x"
+                          Assert.Equal("Aux number not valid", MessageBoxFrom(Sub() .AuxOnButton.PerformClick()))
+                          .AuxValueText.Text = "1"
+                      End With
+                  End Sub)
+    End Sub
+
+End Class
