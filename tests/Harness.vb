@@ -224,6 +224,9 @@ Public Module Harness
     End Sub
 
     Private Sub StopStandIns()
+        ' The program stops polling its serial port first: once the serial stand-in has gone, each
+        ' read of the port throws.
+        If App IsNot Nothing Then App.Window.BeginInvoke(Sub() Forms.Camset.UsbReadTimer.Enabled = False).AsyncWaitHandle.WaitOne(5000)
         For Each Helper As Process In Helpers
             Try
                 If Not Helper.HasExited Then Helper.Kill()

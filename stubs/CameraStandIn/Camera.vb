@@ -525,8 +525,17 @@ Module Camera
                 If (Image(Flags1) And 16) <> 0 Then Reverse = -1 Else Reverse = 1
                 If (Motion And 4) <> 0 Then TiltRate = -TiltSpeed * CountsPerSpeed * Reverse Else TiltRate = TiltSpeed * CountsPerSpeed * Reverse
             End If
-            ' A preset or position move goes at full speed and stops on its target.
-            If PanTarget >= 0 Then PanRate = Toward(Pan, PanTarget, Seconds)
+            ' A preset or position move goes at full speed and stops on its target; pan takes the
+            ' shorter way round.
+            If PanTarget >= 0 Then
+                If PanTarget - Pan > (MaxPosition + 1) / 2 Then
+                    PanRate = Toward(Pan, PanTarget - MaxPosition - 1, Seconds)
+                ElseIf Pan - PanTarget > (MaxPosition + 1) / 2 Then
+                    PanRate = Toward(Pan, PanTarget + MaxPosition + 1, Seconds)
+                Else
+                    PanRate = Toward(Pan, PanTarget, Seconds)
+                End If
+            End If
             If TiltTarget >= 0 Then TiltRate = Toward(Tilt, TiltTarget, Seconds)
 
             ' Pan turns round and round; tilt, zoom and focus stop at their ends.
