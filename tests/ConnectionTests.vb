@@ -448,41 +448,44 @@ Friend Module ProgramSteps
 
     ''' <summary>
     ''' Runs Opens, a step that shows a modal dialog or message box, and runs Steps inside the
-    ''' dialog once it is up (a dialog already open before Opens is not taken for it). A failure in
-    ''' Steps closes the dialog and fails the test, as does a dialog that never came. A timer looks
-    ''' for the dialog, so the program's own waits (DoEvents loops) run on while it waits.
+    ''' dialog once it is up; a failure in Steps, or a dialog that never came, fails the test.
     ''' </summary>
     Public Sub InDialog(ByVal Opens As Action, ByVal Steps As Action(Of Form))
-        Dim Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(Open) Open.Modal And Open.Visible).ToList()
-        Dim Failure As Exception = Nothing
-        Dim Shown As Boolean = False
-        Dim Until As Date = Now.AddSeconds(20)
-        Dim Poll As New Windows.Forms.Timer With {.Interval = 20}
+        Assert.True(AnsweredModal(Opens, Steps), "The dialog did not show.")
+    End Sub
 
-        AddHandler Poll.Tick, Sub()
-                                  Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Modal And Open.Visible And Not Before.Contains(Open))
-                                  If Dialog IsNot Nothing Then
+    ''' <summary>
+    ''' Runs Steps and, in the first modal form they show, Answer; says whether one came (a dialog
+    ''' already open before Steps is not taken for it). A failure in Answer closes the dialog and
+    ''' fails the test. A timer looks for the form: the program's waits pump messages before some
+    ''' of its dialogs show, and a check that posts itself again (as InNextDialog does) would keep
+    ''' such a pump busy under Mono. Nothing is left looking for a form once Steps are done.
+    ''' </summary>
+    Public Function AnsweredModal(ByVal Steps As Action, ByVal Answer As Action(Of Form)) As Boolean
+        Dim Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(Open) Open.Modal And Open.Visible).ToList()
+        Dim Shown As Boolean
+        Dim Failure As Exception = Nothing
+
+        Using Poll As New Windows.Forms.Timer With {.Interval = 10}
+            AddHandler Poll.Tick, Sub()
+                                      Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Modal And Open.Visible And Not Before.Contains(Open))
+                                      If Dialog Is Nothing Then Exit Sub
                                       Poll.Stop()
                                       Shown = True
                                       Try
-                                          Steps(Dialog)
+                                          Answer(Dialog)
                                       Catch ex As Exception
                                           Failure = ex
                                           Dialog.Close()
                                       End Try
-                                  ElseIf Now > Until Then
-                                      Poll.Stop()
-                                  End If
-                              End Sub
-        Poll.Start()
-        Try
-            Opens()
-        Finally
-            Poll.Dispose()
-        End Try
+                                  End Sub
+            Poll.Start()
+            Steps()
+        End Using
         If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
-        Assert.True(Shown, "The dialog did not show.")
-    End Sub
+
+        Return Shown
+    End Function
 
     ''' <summary>
     ''' The caption and message of a message box. Mono's box draws its message itself, from a field

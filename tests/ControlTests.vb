@@ -159,38 +159,6 @@ Public MustInherit Class CameraControlTest
     End Function
 
     ''' <summary>
-    ''' Runs Steps and, in the first modal form they show, Answer; says whether one came. A timer
-    ''' looks for the form: the program's waits pump messages before some of its dialogs show,
-    ''' and a check that posts itself again (as InNextDialog does) would keep such a pump busy
-    ''' under Mono. Nothing is left looking for a form once Steps are done.
-    ''' </summary>
-    Protected Shared Function AnsweredModal(ByVal Steps As Action, ByVal Answer As Action(Of Form)) As Boolean
-        Dim Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(Open) Open.Modal And Open.Visible).ToList()
-        Dim Shown As Boolean
-        Dim Failure As Exception = Nothing
-
-        Using Poll As New System.Windows.Forms.Timer With {.Interval = 10}
-            AddHandler Poll.Tick, Sub()
-                                      Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Modal And Open.Visible And Not Before.Contains(Open))
-                                      If Dialog Is Nothing Then Exit Sub
-                                      Poll.Stop()
-                                      Shown = True
-                                      Try
-                                          Answer(Dialog)
-                                      Catch ex As Exception
-                                          Failure = ex
-                                          Dialog.Close()
-                                      End Try
-                                  End Sub
-            Poll.Start()
-            Steps()
-        End Using
-        If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
-
-        Return Shown
-    End Function
-
-    ''' <summary>
     ''' Runs Steps and presses the first button of the message box they show. Returns the box's
     ''' message (Mono's box keeps it in a field of its own), or Nothing when no box came.
     ''' </summary>
