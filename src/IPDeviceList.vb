@@ -17,13 +17,13 @@ Public Class IPDeviceList
             If IsNumeric(IPAddress1Text.Text) = False Or Len(IPAddress1Text.Text) = 0 Then
                 IPAddressGood = False
             End If
-            If IsNumeric(IPAddress1Text.Text) = False Or Len(IPAddress1Text.Text) = 0 Then
+            If IsNumeric(IPAddress2Text.Text) = False Or Len(IPAddress2Text.Text) = 0 Then
                 IPAddressGood = False
             End If
-            If IsNumeric(IPAddress1Text.Text) = False Or Len(IPAddress1Text.Text) = 0 Then
+            If IsNumeric(IPAddress3Text.Text) = False Or Len(IPAddress3Text.Text) = 0 Then
                 IPAddressGood = False
             End If
-            If IsNumeric(IPAddress1Text.Text) = False Or Len(IPAddress1Text.Text) = 0 Then
+            If IsNumeric(IPAddress4Text.Text) = False Or Len(IPAddress4Text.Text) = 0 Then
                 IPAddressGood = False
             End If
 

@@ -2,8 +2,9 @@
 # Builds the program and starts it on this machine with the stand-ins of stubs/: the camera
 # stand-in on 127.0.0.1:4001 (address 1), the serial port /dev/ttyUSB9 joined to it, the IP
 # encoder at 127.0.0.1 whose serial port is joined to it too, and the USB adapters named in
-# CAMSET_USB_ADAPTERS (none unless set, e.g. CAMSET_USB_ADAPTERS=127.0.0.1:4001). Runs under Xvfb
-# when there is no display. The stand-ins stop when the program ends.
+# CAMSET_USB_ADAPTERS (none unless set, e.g. CAMSET_USB_ADAPTERS=127.0.0.1:4001). CAMERA_ALARMS
+# gives the camera's alarm inputs that are on, as a number (bit 0 for input 1; 0 when unset). Runs
+# under Xvfb when there is no display. The stand-ins stop when the program ends.
 set -e
 cd "$(dirname "$0")/.."
 Root=$(pwd)
@@ -14,7 +15,7 @@ dotnet build src/UniversalCamset.vbproj -nologo -v q
 dotnet build stubs/CameraStandIn/CameraStandIn.vbproj -nologo -v q
 
 Log=$(mktemp /tmp/camera-XXXX.log)
-mono stubs/CameraStandIn/bin/Debug/net48/CameraStandIn.exe "$Port" 1 > "$Log" 2>&1 &
+mono stubs/CameraStandIn/bin/Debug/net48/CameraStandIn.exe "$Port" 1 "${CAMERA_ALARMS:-0}" > "$Log" 2>&1 &
 Camera=$!
 sleep 2
 stubs/serial/start-serial.sh "$Serial" "$Port" &

@@ -222,7 +222,8 @@ Public Class CommsTestingTests
                       ClearCameraLog()
                       Assert.Equal("Test :: 2" & vbCrLf & "Passes :: 2" & vbCrLf & "Fails :: 0" & vbCrLf & "Time Outs :: 0", RunTest(Forms.CommsTesting.AlarmCommsTestRadio, 2))
                       Assert.True(CameraLogged("<- 01086H"))
-                      Assert.Equal(8, Forms.CommsTesting.CommsTestResults2Text.Lines.Count(Function(Line) Line Like "Alarm # : Off"))
+                      ' The camera's inputs 1 and 3 are on (Harness.CameraAlarms).
+                      Assert.Equal({"Alarm 1 : On", "Alarm 2 : Off", "Alarm 3 : On", "Alarm 4 : Off", "Alarm 5 : Off", "Alarm 6 : Off", "Alarm 7 : Off", "Alarm 8 : Off", ""}, Forms.CommsTesting.CommsTestResults2Text.Lines)
                   End Sub)
     End Sub
 

@@ -17,6 +17,8 @@ Public Module Harness
     ' two test runs on one machine do not share it.
     Public ReadOnly SerialPortName As String = If(Environment.GetEnvironmentVariable("CAMSET_TEST_SERIAL"), "/dev/ttyUSB9")
     Public Const CameraAddress As Integer = 1
+    ' The camera's alarm inputs that are on: 1 and 3
+    Public Const CameraAlarms As Integer = 5
 
     Public CameraPort As Integer
     ' The pages the main window held when it was first shown
@@ -110,7 +112,7 @@ Public Module Harness
         CameraPort = CType(Listener.LocalEndpoint, IPEndPoint).Port
         Listener.Stop()
 
-        Dim Camera As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(RepoRoot, "stubs/CameraStandIn/bin/Debug/net48/CameraStandIn.exe") & """ " & CameraPort & " " & CameraAddress) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Camera As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(RepoRoot, "stubs/CameraStandIn/bin/Debug/net48/CameraStandIn.exe") & """ " & CameraPort & " " & CameraAddress & " " & CameraAlarms) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         AddHandler Camera.OutputDataReceived, Sub(Sender As Object, e As DataReceivedEventArgs)
                                                   If e.Data IsNot Nothing Then
                                                       SyncLock CameraLog

@@ -151,6 +151,42 @@ Public Class IPTests
                   End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A typed address with boxes left empty is refused with a message, and the dialog stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ATypedAddressWithEmptyBoxesIsRefused()
+        OnProgram(Sub()
+                      UseCamera("300/400/440", "FV")
+                      Dim Message As String = Nothing
+                      Try
+                          InDialog(Sub() Forms.Camset.CommPortList.SelectedItem = "IP",
+                                   Sub(Dialog)
+                                       With Forms.IPDeviceList
+                                           .SpecifyIPAddressRadio.Checked = True
+                                           .IPAddress1Text.Text = "7"
+                                           .IPAddress2Text.Text = ""
+                                           .IPAddress3Text.Text = ""
+                                           .IPAddress4Text.Text = ""
+                                           InDialog(Sub() .SelectIPDeviceButton.PerformClick(),
+                                                    Sub(Box)
+                                                        Message = MessageText(Box)
+                                                        PressButton(Box, "OK")
+                                                    End Sub)
+                                           Assert.True(Dialog.Visible)
+                                           .CancelIPDeviceButton.PerformClick()
+                                       End With
+                                   End Sub)
+
+                          Assert.Contains("ensure all values are numeric", Message)
+                          Assert.Equal(0, CInt(Forms.Camset.CommsConnection))
+                      Finally
+                          Forms.IPDeviceList.ScanNetworkRadio.Checked = True
+                          UseCamera("300/400/440", "FV")
+                      End Try
+                  End Sub)
+    End Sub
+
     <Fact>
     Public Sub AScanThatFindsNoEncoderSaysSo()
         Try

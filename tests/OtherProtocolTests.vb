@@ -85,6 +85,10 @@ Public Class OtherProtocolTests
                           Assert.True(CameraLogged(Bosch(7, 1, 12)))
                           .AuxOffButton.PerformClick()
                           Assert.True(CameraLogged(Bosch(7, 2, 12)))
+                          ' Aux 10 puts a line feed in the frame; the far end still sees every byte.
+                          .AuxValueText.Text = "10"
+                          .AuxOnButton.PerformClick()
+                          Assert.True(CameraLogged(Bosch(7, 1, 10)))
 
                           .AuxValueText.Text = "x"
                           Assert.Equal("Aux number not valid", MessageBoxFrom(Sub() .AuxOnButton.PerformClick()))

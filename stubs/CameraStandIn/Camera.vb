@@ -35,6 +35,9 @@ Module Camera
     ' Without a command for this long the boot loader starts the firmware
     Private Const LoaderTimeout As Integer = 30000
 
+    ' The alarm inputs that are on, bit 0 for input 1 (wired, not stored in the image)
+    Public Alarms As Integer
+
     Private Image(ImageSize - 1) As Byte
     ' The setup menu's working copy of the image
     Private Ram() As Byte
@@ -174,8 +177,8 @@ Module Camera
                 Data = ""
 
             Case "H"
-                ' Ten characters the program does not read, then the alarm inputs (none wired)
-                Data = "0000000000" & HexText(0, 2)
+                ' Ten characters the program does not read, then the alarm inputs
+                Data = "0000000000" & HexText(Alarms, 2)
 
             Case "Y"
                 Data = Version
