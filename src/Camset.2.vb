@@ -1,5 +1,6 @@
 Partial Public Class Camset
     Inherits System.Windows.Forms.Form
+    Implements IMessageFilter
 
     Public Protocol As Control
     Public RunPotTest As Boolean
@@ -401,6 +402,24 @@ Partial Public Class Camset
         DecodeKeyUpEvent(e.KeyCode, e.Shift)
 
     End Sub
+
+    ''' <summary>
+    ''' Under Mono only (Camset_Load adds it). Mono opens the menu on Alt with a key that is no
+    ''' mnemonic and on the release of Alt, and the menu then keeps the keyboard. While Alt and
+    ''' numpad digits choose a preset, the digits' characters are dropped and the release of Alt
+    ''' goes to DecodeKeyUpEvent alone.
+    ''' </summary>
+    Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        Const WM_SYSKEYUP As Integer = &H105
+        Const WM_SYSCHAR As Integer = &H106
+
+        If StoreKeys And m.Msg = WM_SYSCHAR Then Return Char.IsDigit(ChrW(m.WParam.ToInt32()))
+        If StoreKeys And KeyedPresetNumber > 0 And m.Msg = WM_SYSKEYUP And m.WParam.ToInt32() = 18 Then
+            DecodeKeyUpEvent(18, False)
+            Return True
+        End If
+        Return False
+    End Function
 
     'STORES LAST SETTINGS TO THE UNIVERSAL CAMSET SAVE FILE
     Public Sub UpdateUCSetupFile()

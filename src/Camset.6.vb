@@ -127,6 +127,7 @@ Partial Public Class Camset
     Private Sub Camset_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Application.AddMessageFilter(Me)
 
         ' CurDir is the working directory at start-up, which need not be the executable's folder.
         ' The help file path is built from it.

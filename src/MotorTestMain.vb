@@ -117,6 +117,8 @@ Public Class MotorTestMain
         Me.MotorTestGraphPane.IsEnableHZoom = True
         Me.MotorTestGraphPane.IsEnableVPan = False
         Me.MotorTestGraphPane.IsEnableVZoom = False
+        ' No drag zoom on Linux: Mono lacks the gdi32 calls of ZedGraph's zoom frame.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Me.MotorTestGraphPane.ZoomButtons = MouseButtons.None
 
         myPane.Fill = New ZedGraph.Fill(Color.FromArgb(240, 240, 240), Color.FromArgb(240, 240, 240), 45.0F)
         myPane.Title.IsVisible = False

@@ -34,6 +34,9 @@ Public Class RotationAnalyser
     Sub New()
         'Call InitialiseComponent
         InitializeComponent()
+        ' Mono on Linux lacks the gdi32 calls that ZedGraph draws its drag-zoom frame with, so
+        ' there the mouse wheel zooms and a drag does not.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then RotationAnalyserGraph.ZoomButtons = MouseButtons.None
     End Sub
 
     'This function wraps the code required to capture data according to the 

@@ -259,6 +259,30 @@ Public Class KeyboardTests
                   End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Alt and a numpad digit typed on the keyboard go to that preset when Alt is let go, and the
+    ''' keys after it still reach the camera (the menu does not keep the keyboard). The keys come
+    ''' through the program's own message loop, which the test leaves alone meanwhile; the program
+    ''' takes a key only a tenth of a second after the last.
+    ''' </summary>
+    <Fact>
+    Public Sub AltAndANumpadDigitOnTheKeyboardGoToThePresetAndLeaveTheKeysWorking()
+        ' The display's keys go to the window under the pointer.
+        Dim Over As Drawing.Point = OnProgram(Function()
+                                                  Prepare(Fv400, Pages.PTZ)
+                                                  Forms.PTZControls.SpeedTrackBar.Focus()
+                                                  WaitFor(Function() Not Forms.Camset.KeyboardControlTimer.Enabled)
+                                                  ClearCameraLog()
+                                                  Return Forms.PTZControls.PointToScreen(New Drawing.Point(2, 2))
+                                              End Function)
+
+        XDoTool("mousemove --sync " & Over.X & " " & Over.Y & " keydown Alt_L sleep 0.5 key KP_3 sleep 0.5 keyup Alt_L sleep 0.5 key 1")
+        OnProgram(Sub()
+                      Assert.True(CameraLogged("L03"))
+                      Assert.True(CameraLogged("L01"))
+                  End Sub)
+    End Sub
+
     <Fact>
     Public Sub SpeedKeysStepTheSpeedByTenWithinOneAndAHundred()
         OnProgram(Sub()

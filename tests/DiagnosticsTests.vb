@@ -83,6 +83,20 @@ Public MustInherit Class PageTestSteps
     End Function
 
     ''' <summary>
+    ''' Moves the mouse to Spot (a point of the control) and runs the xdotool Steps there on the
+    ''' display while the program handles what comes, as a user's hand goes on moving while the
+    ''' program waits for the camera.
+    ''' </summary>
+    Protected Shared Sub MouseOn(ByVal Target As System.Windows.Forms.Control, ByVal Spot As Drawing.Point, ByVal Steps As String)
+        Dim OnScreen As Drawing.Point = Target.PointToScreen(Spot)
+
+        Using Tool As Process = Process.Start(New ProcessStartInfo("xdotool", "mousemove --sync " & OnScreen.X & " " & OnScreen.Y & " " & Steps) With {.UseShellExecute = False})
+            Assert.True(WaitUntil(Function() Tool.HasExited, 10))
+        End Using
+        WaitUntil(Function() False, 0.5)
+    End Sub
+
+    ''' <summary>
     ''' The FV camera at the stand-in's address, on the serial port.
     ''' </summary>
     Protected Shared Sub UseFvCamera(ByVal Model As String)

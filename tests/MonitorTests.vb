@@ -194,6 +194,10 @@ Public Class MotorTestTests
                       Assert.Equal(CDbl(Last.Item("Position")), Pane.CurveList(0).Points(Rows - 1).Y)
                       ' 6E control card: 24 V less a little for moving motors
                       Assert.InRange(Val(Forms.MotorTestMain.PSULevelLabel.Text), 20.0, 24.0)
+                      ' A drag across the graph does not stop the program.
+                      With Forms.MotorTestMain.MotorTestGraphPane
+                          MouseOn(Forms.MotorTestMain.MotorTestGraphPane, New Drawing.Point(.Width \ 3, .Height \ 2), "mousedown 1 mousemove_relative 40 0 mouseup 1")
+                      End With
                       InDialog("Save As", Sub(Dialog) SaveFileAs(Dialog, Plot))
                       Forms.MotorTestMain.MotorTestSaveData.PerformClick()
                   End Sub)
@@ -246,6 +250,19 @@ Public Class RotationAnalyserTests
                           ' The camera drives the tilt motor at PWM 40 + 3/4 of the speed
                           Assert.Equal(": 135", .TestResultsMaxPWMLabel.Text)
                           Assert.Equal(": 135", .TestResultsMinPWMLabel.Text)
+
+                          ' A click on the graph sends the camera to the tilt of that reading (Up
+                          ' is a tilt run), while the hand goes on moving.
+                          Dim Chart As Drawing.RectangleF = .RotationAnalyserGraph.GraphPane.Chart.Rect
+                          Dim Spot As New Drawing.Point(CInt(Chart.X + Chart.Width / 2), CInt(Chart.Y + Chart.Height / 2))
+                          Dim Reading, PWM As Double
+                          .RotationAnalyserGraph.GraphPane.ReverseTransform(Spot, Reading, PWM)
+                          ClearCameraLog()
+                          MouseOn(.RotationAnalyserGraph, Spot, "click 1 sleep 0.1 mousemove_relative 20 0")
+                          ' Pan as it is, then tilt (the camera's tilt offset is 0)
+                          Assert.True(CameraLoggedLike("<- 01146N[0-9A-F]{3}" & Hex(CInt(Reading)).PadLeft(3, "0"c)))
+                          ' A drag across the graph does not stop the program.
+                          MouseOn(.RotationAnalyserGraph, Spot, "mousedown 1 mousemove_relative 40 0 mouseup 1")
 
                           ' Mono's rich text box cannot paste the graph picture: it says so.
                           AnswerOK("", Shown)
