@@ -121,41 +121,11 @@ Public Class IPTests
     End Sub
 
     ''' <summary>
-    ''' An address typed in the dialog where no encoder answers makes no link.
+    ''' A typed address with boxes left empty is refused with a message, and the dialog stays; a
+    ''' whole address where no encoder answers makes no link.
     ''' </summary>
     <Fact>
-    Public Sub AnAddressWithNoEncoderIsRefused()
-        OnProgram(Sub()
-                      UseCamera("300/400/440", "FV")
-                      Try
-                          InDialog(Sub() Forms.Camset.CommPortList.SelectedItem = "IP",
-                                   Sub(Dialog)
-                                       With Forms.IPDeviceList
-                                           .SpecifyIPAddressRadio.Checked = True
-                                           .IPAddress1Text.Text = "127"
-                                           .IPAddress2Text.Text = "0"
-                                           .IPAddress3Text.Text = "0"
-                                           .IPAddress4Text.Text = "2"
-                                           .SelectIPDeviceButton.PerformClick()
-                                       End With
-                                   End Sub)
-
-                          Assert.Equal(0, CInt(Forms.Camset.CommsConnection))
-                          Assert.Equal("Close", Forms.Camset.CommPortList.SelectedItem)
-                          Assert.Equal("Not Connected", Forms.Camset.CurrentIPAddressText.Text)
-                          Assert.True(Forms.Camset.CommPortList.Enabled)
-                      Finally
-                          Forms.IPDeviceList.ScanNetworkRadio.Checked = True
-                          UseCamera("300/400/440", "FV")
-                      End Try
-                  End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' A typed address with boxes left empty is refused with a message, and the dialog stays.
-    ''' </summary>
-    <Fact>
-    Public Sub ATypedAddressWithEmptyBoxesIsRefused()
+    Public Sub ATypedAddressWithEmptyBoxesOrNoEncoderIsRefused()
         OnProgram(Sub()
                       UseCamera("300/400/440", "FV")
                       Dim Message As String = Nothing
@@ -164,7 +134,7 @@ Public Class IPTests
                                    Sub(Dialog)
                                        With Forms.IPDeviceList
                                            .SpecifyIPAddressRadio.Checked = True
-                                           .IPAddress1Text.Text = "7"
+                                           .IPAddress1Text.Text = "127"
                                            .IPAddress2Text.Text = ""
                                            .IPAddress3Text.Text = ""
                                            .IPAddress4Text.Text = ""
@@ -174,12 +144,18 @@ Public Class IPTests
                                                         PressButton(Box, "OK")
                                                     End Sub)
                                            Assert.True(Dialog.Visible)
-                                           .CancelIPDeviceButton.PerformClick()
+                                           .IPAddress2Text.Text = "0"
+                                           .IPAddress3Text.Text = "0"
+                                           .IPAddress4Text.Text = "2"
+                                           .SelectIPDeviceButton.PerformClick()
                                        End With
                                    End Sub)
 
                           Assert.Contains("ensure all values are numeric", Message)
                           Assert.Equal(0, CInt(Forms.Camset.CommsConnection))
+                          Assert.Equal("Close", Forms.Camset.CommPortList.SelectedItem)
+                          Assert.Equal("Not Connected", Forms.Camset.CurrentIPAddressText.Text)
+                          Assert.True(Forms.Camset.CommPortList.Enabled)
                       Finally
                           Forms.IPDeviceList.ScanNetworkRadio.Checked = True
                           UseCamera("300/400/440", "FV")
