@@ -1063,12 +1063,13 @@ Public Class Photoscan_MIC_400
             MsgBox("Address value too low, setting to 1", MsgBoxStyle.OkOnly, "Info")
         End If
         ' GetPTZFByte runs only after Send's address and site checks pass. If that frame is
-        ' rejected, the flag stays set and is consumed by whatever frame is sent next.
+        ' rejected, the flag is cleared below so later frames are unaffected.
         SetAddress = True  'tell the GetPTZFByte routine that the next command sent (speed 1) is the set serial command     
         ' The frame still goes to the address currently in Camset.CurrentAddress. The new address
         ' travels as the data byte, for example FF 00 00 pp tt 3F 05 FE when moving dome 1 to
         ' address 5.
         PhotoscanCommand(NewAddress)
+        SetAddress = False
         Return True
 
     End Function
@@ -1934,6 +1935,7 @@ Public Class Photoscan_MIC_400
         ' The site goes out as the data byte, paired with PTZF &HF in the same frame.
         SetSite = True
         PhotoscanCommand(NewSite)
+        SetSite = False
 
     End Sub
 
