@@ -434,7 +434,7 @@ Module AD_MIC_400_Module
                 CommandCS = CommandCS Xor Microsoft.VisualBasic.Asc(Mid(Command, LoopCounter, 1))
             Next LoopCounter
 
-            CommandCS = CommandCS + &H80
+            CommandCS = CommandCS Xor &H80
 
 
             If CommandCS = Microsoft.VisualBasic.Asc(Mid(Command, Len(Command), 1)) Then
@@ -1038,7 +1038,7 @@ Module AD_MIC_400_Module
             SettingsSerialNumber.SerialNoText.Text = vbNullString
             Data = "[01"
             Send(Data)
-            If WaitForResponse(Camset.DefaultWait, 1) Then
+            If WaitForResponse(Camset.DefaultWait, 25) Then
                 For Char1 = 0 To 8
                     ' Nine characters, each decoded from a pair of hex digits starting at
                     ' character 8, so characters 8 to 25 of the reply are read. Example: "31" →
@@ -1322,7 +1322,7 @@ Module AD_MIC_400_Module
                 If TestCancelled = False Then
 
                     'Check Micset protocol on address.
-                    Data = Chr(&H94) + Chr(108 - AddressCount)
+                    Data = Chr(&H94)
 
                     Camset.CurrentAddress.Text = Format((AddressCount), "") 'set current address to address counted to
 
