@@ -200,7 +200,7 @@ Public Class Bosch_MIC_400
                 If WaitForResponse(500) = True Then             'Wait Up to 500ms for the response
                     ' Each field is four ASCII hex characters at a fixed offset: pan speed at 5-8,
                     ' pan PWM at 9-12, pan position at 13-16, tilt speed at 21-24, tilt PWM at
-                    ' 25-28, tilt position at 29-32 and supply level at 43-46. For example, "01F4"
+                    ' 25-28, tilt position at 29-32 and supply level at 33-36. For example, "01F4"
                     ' reads as 500.
                     Dim PanPosition As Integer = Val("&H" & Mid(Response, 13, 4))
                     Dim PanPWM As Integer = Val("&H" & Mid(Response, 9, 4))
@@ -210,7 +210,7 @@ Public Class Bosch_MIC_400
                     Dim TiltPosition As Integer = Val("&H" & Mid(Response, 29, 4))
                     Dim TiltPWM As Integer = Val("&H" & Mid(Response, 25, 4))
                     Dim TiltSpeed As Integer = Val("&H" & Mid(Response, 21, 4))
-                    Dim PSULevel As Integer = Val("&H" & Mid(Response, 43, 4))
+                    Dim PSULevel As Integer = Val("&H" & Mid(Response, 33, 4))
                     ' Worked values: on the 6E card a level of 1200 gives 1200 * 2 / 100 = 24.00
                     ' V. On the other card a level of 482 gives 482 * 0.04981 = 24.01 V.
                     Dim PSUVoltage As Single                                        'Convert PSU Level into Voltage
@@ -348,8 +348,8 @@ Public Class Bosch_MIC_400
                         Camset.BootMessage.Text = ""                'clear boot message box
                         ' Send reads CurrentAddress for every later command, so this line
                         ' redirects all further commands to the reported address. If none of the
-                        ' five characters is a digit, the box is set to empty.
-                        Camset.CurrentAddress.Text = CommunicationType 'set address box to current address
+                        ' five characters is a digit, the box keeps its current address.
+                        If CommunicationType <> "" Then Camset.CurrentAddress.Text = CommunicationType 'set address box to current address
                     End If
                     Camset.BootMessage.Text = Camset.BootMessage.Text & Response & vbNewLine 'Add the boot message string to the rest of the boot message
                 End If
@@ -391,10 +391,11 @@ Public Class Bosch_MIC_400
         ' Response is emptied here, so the offsets the caller reads count from the first byte
         ' received after this point.
         Response = ""                                               'Clear Response
-        ' DateAndTime.Timer counts seconds since midnight, including fractions. The deadline is
-        ' the start time plus WaitmS / 1000; for example, 500 ms gives start + 0.5.
+        ' DateAndTime.Timer counts seconds since midnight, including fractions. The elapsed time
+        ' is taken modulo one day, so a wait that crosses midnight still times out; for example,
+        ' 500 ms ends once 0.5 s have passed.
         Dim TimerVal As Double = DateAndTime.Timer                  'Record Start time
-        Do While ResponseSaved = False And DateAndTime.Timer < TimerVal + WaitmS / 1000 'Keep checking until either the timeout condition is met, Or we get a response
+        Do While ResponseSaved = False And ((DateAndTime.Timer - TimerVal + 86400) Mod 86400) < WaitmS / 1000 'Keep checking until either the timeout condition is met, Or we get a response
             ' DoEvents runs queued UI messages inside the loop, so button handlers and other
             ' commands can execute during the wait. The loop spins the thread for the whole
             ' timeout.
