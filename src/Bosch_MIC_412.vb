@@ -18,7 +18,7 @@ Module Bosch_MIC_412_Module
     Dim PanOn As Boolean
     Dim PanRight As Boolean
     Dim CloseIris As Boolean
-    Dim StopIris As Boolean
+    Dim StopIris As Boolean = True
     Dim FocusOn As Boolean
 
     ''' <summary>
@@ -172,7 +172,7 @@ Module Bosch_MIC_412_Module
             TiltPWM = CInt(Val("&H" & Mid(Response, 25, 4)))
             TiltSpeed = CInt(Val("&H" & Mid(Response, 21, 4)))
 
-            PSUReading = CInt(Val("&H" & Mid(Response, 43, 4)))
+            PSUReading = CInt(Val("&H" & Mid(Response, 33, 4)))
 
             ' The PSU scale depends on the control card chosen in MotorTestSettings. A reading of
             ' 400 shows 8.00 V on the 6E card (400 * 2 / 100) and 19.92 V otherwise (400 *
@@ -1153,7 +1153,7 @@ Module Bosch_MIC_412_Module
 
 
     Public Sub PrivacyCommand(ByVal Byte1 As Byte, ByVal Byte2 As Byte) Implements Control.PrivacyCommand
-      Data = Chr(28) & Chr(Val("&H" + Byte1)) & Chr(Val("&H" + Byte2))
+      Data = Chr(28) & Chr(Byte1) & Chr(Byte2)
       Send(Data)
     End Sub
 
