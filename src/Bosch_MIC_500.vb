@@ -221,7 +221,7 @@ Module Bosch_MIC_500_Module
 
                         ' Reply fields are 4-character hex groups. For pan: hall period at 5, PWM
                         ' at 9, position at 13. For tilt: the same at 21, 25 and 29. The supply
-                        ' reading is at 43.
+                        ' reading is at 33.
                         Dim TempPanPosition As Integer = Val("&H" & Mid(Response, 13, 4))
                         Dim TempPanSpeed As Integer
                         Dim TempPanPWM As Integer = Val("&H" & Mid(Response, 9, 4))
@@ -232,11 +232,9 @@ Module Bosch_MIC_500_Module
                         Dim TempTiltHallPeriod As Integer = Val("&H" & Mid(Response, 21, 4))
                         Dim PSULevel As Single
 
-                        ' Position 43 lies beyond the 37 characters that complete the reply, so
-                        ' this group holds only what had arrived before the wait returned. A
-                        ' shorter buffer gives an empty or partial group, and Val then returns 0
-                        ' or a smaller value.
-                        Dim BMC As Integer = Val("&H" & Mid(Response, 43, 4))
+                        ' Positions 33 to 36 lie within the 37 characters that complete the
+                        ' reply, so this group holds the whole supply reading.
+                        Dim BMC As Integer = Val("&H" & Mid(Response, 33, 4))
 
                         ' Supply scaling depends on the selected control card. On the 6E card, a
                         ' reading of 1200 (&H04B0) gives 1200 * 2 / 100 = 24.00 V. On the other
@@ -387,9 +385,8 @@ Module Bosch_MIC_500_Module
                     ' the next request.
                     ResponseSaved = True
                     ' After a completed reply, ResponseLength is replaced by the last two received
-                    ' characters read as a hex number. GetTempHumidity and GetTimers set it only
-                    ' once, before their loops, so from their second request on the completion
-                    ' point comes from this value. PotTest sets it to 37 again on every call. If
+                    ' characters read as a hex number. GetTempHumidity and GetTimers set it to 11
+                    ' again before each request, and PotTest sets it to 37 on every call. If
                     ' the two characters are not hex digits, Val gives 0, and the next single byte
                     ' then completes a reply.
                     ResponseLength = Val("&H" & Chr(PreviousByte) & Chr(Receive))
@@ -485,10 +482,11 @@ Module Bosch_MIC_500_Module
             ResponseSaved = False
             Response = ""
 
-            ' Timer counts seconds, so the wait is divided by 1000: a 500 ms wait adds 0.5 to the
-            ' start value.
+            ' Timer counts seconds, so the wait is divided by 1000: a 500 ms wait ends 0.5 s after
+            ' the start. The elapsed time is taken modulo one day, so a wait that crosses midnight
+            ' still times out.
             Start = DateAndTime.Timer
-            Do While ResponseSaved = False And DateAndTime.Timer < (Start + (WaitmS / 1000))
+            Do While ResponseSaved = False And ((DateAndTime.Timer - Start + 86400) Mod 86400) < (WaitmS / 1000)
                 ' The loop keeps the calling thread busy. DoEvents lets the forms go on handling
                 ' events while it waits. ResponseSaved changes only in ReceiveData.
                 Application.DoEvents()
@@ -1043,6 +1041,7 @@ Module Bosch_MIC_500_Module
             ' clear command used by ClearStatistics, so it is never requested here.
             For Count = 0 To 5
 
+                ResponseLength = 11
                 Data = Chr(&H22) & Chr(Count) & Chr(&H0)
                 Send(Data)
 
@@ -1088,6 +1087,7 @@ Module Bosch_MIC_500_Module
             ' because it clears the statistics.
             For Count = 7 To 13
 
+                ResponseLength = 11
                 Data = Chr(&H22) & Chr(Count) & Chr(&H0)
                 Send(Data)
 
