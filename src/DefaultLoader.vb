@@ -243,8 +243,11 @@ Public Class DefaultLoader
     SettingsControl.HomeToTourRadio.Checked = GetBooleanSettingValue("Auto Home", "Tour")
     SettingsControl.HomeToPatternRadio.Checked = GetBooleanSettingValue("Auto Home", "Pattern")
     SettingsControl.AutoHomeOffRadio.Checked = GetBooleanSettingValue("Auto Home", "Off")
-    ' Only the enabled state is restored, not the box text. A saved value of 0, or no entry at
-    ' all, reloads with the box disabled, so SaveDefaultSettings will not write it next time.
+    ' The box text is restored where the file holds a value; a box the file leaves out keeps its
+    ' text. A saved value of 0, or no entry at all, reloads with the box disabled, so
+    ' SaveDefaultSettings will not write it next time.
+    If GetActualSettingValue("Auto Home Mins") <> "" Then SettingsControl.HomeMinutesText.Text = GetActualSettingValue("Auto Home Mins")
+    If GetActualSettingValue("Auto Home Secs") <> "" Then SettingsControl.HomeSecondsText.Text = GetActualSettingValue("Auto Home Secs")
     SettingsControl.HomeMinutesText.Enabled = (Val(GetActualSettingValue("Auto Home Mins")) <> 0)
     SettingsControl.HomeSecondsText.Enabled = (Val(GetActualSettingValue("Auto Home Secs")) <> 0)
     ' A missing "Max Gain" entry reads as "", which Val turns into 0 and selects the first item.
