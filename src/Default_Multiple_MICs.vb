@@ -151,6 +151,7 @@ Public Class Default_Multiple_MICs
                     Else
                         UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " + Format(Val(RangeTemp1), "") + " using " + Camset.CommPortList.SelectedItem
                     End If
+                    Application.DoEvents()
 
                     DefaultLoader.SetSettingsToMIC()
                     If CancelUpload = True Then
@@ -197,6 +198,8 @@ NextButIhadToGoTo:
         If AddressRangeRadioButton.Checked = True Then
             InvalidAddress = UploadDefaultsToAddressRange(AddressRangeTextBox.Text)
             InvalidAddress = Camset.CommPortList.SelectedItem + vbTab + vbTab + InvalidAddress
+            Default_Loader_Address_List.AddressListRichTextBox.Text = InvalidAddress
+            Default_Loader_Address_List.ShowDialog()
         Else
             SelectedItems = Nothing
             For loopcount = 0 To (IPDeviceGridView.RowCount - 1)
@@ -226,6 +229,7 @@ NextButIhadToGoTo:
                     Camset.CommsConnection = 0
                     Camset.StopComms = True
                     Camset.CommPortList.SelectedItem = "Close"
+                    MultipleIPRefreshListButton.Enabled = False
 
                     For loopcount = 0 To (IPDeviceGridView.RowCount - 1)
                         ' A Stop pressed during one device's range ends that range. It is seen
@@ -254,6 +258,7 @@ NextButIhadToGoTo:
                     Next
 ' Reached after the last device or after Stop. The previous link is restored either way.
 GoToNextButIhadToGoTo:
+                    MultipleIPRefreshListButton.Enabled = True
                     If OldLinkIsIP = True Then
                         ' If re-opening fails, only a message is shown, and the state is still set
                         ' back to IP.
