@@ -484,14 +484,14 @@ Module FV_MIC_412_Module
                 Response = ""
                 Now = VB.Timer
 
-                Do Until ResponseSaved = True Or VB.Timer >= Now + (WaitmS / 1000)
+                Do Until ResponseSaved = True Or ((VB.Timer - Now + 86400) Mod 86400) >= (WaitmS / 1000)
                     Application.DoEvents()
                 Loop
 
                 WaitForResponse = ResponseSaved
             Else
                 Now = VB.Timer
-                Do Until VB.Timer >= Now + 0.05
+                Do Until ((VB.Timer - Now + 86400) Mod 86400) >= 0.05
                     Application.DoEvents()
                 Loop
             End If
@@ -1677,9 +1677,9 @@ Module FV_MIC_412_Module
             TestCancelled = False
 
             For x = 1 To Reps
-                Data = "H"
-                Send(Data)
                 If Not TestCancelled Then
+                    Data = "H"
+                    Send(Data)
                     If WaitForResponse(1000) = True Then
                         If CheckCS(Response) = True Then
                             Passes += 1
