@@ -1261,9 +1261,9 @@ Module FV_MIC_500_Module
             GoodCount = 0
             TestCancelled = False
             For TestNo = 1 To Reps
-                Data = "H"
-                Send(Data)
                 If Not TestCancelled Then
+                    Data = "H"
+                    Send(Data)
                     If WaitForResponse(1000, "H") Then
                         If CheckCS(Response) Then
                             GoodCount += 1
@@ -1593,6 +1593,8 @@ Module FV_MIC_500_Module
                             Data = Data & Mid(LineData, 6, 2)
                         Else
                             MsgBox("File Contains Errors", , "Error")
+                            Sr.Close()
+                            Exit Sub
                         End If
                     Next
                 End If
