@@ -380,10 +380,10 @@ Module Kalatel_MIC_400_Module
             MessageStarted = False
             Response = ""  'reset expected response
 
-            ' Timer counts seconds since midnight. A wait started just before midnight therefore
-            ' does not time out and ends only when the bytes arrive.
+            ' Timer counts seconds since midnight. The elapsed time is taken modulo one day, so a
+            ' wait that crosses midnight still times out.
             StartTime = DateAndTime.Timer
-            While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartTime + (WaitmS / 1000)
+            While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < (WaitmS / 1000)
                 ' DoEvents lets pending events run during the wait, so user clicks can start other
                 ' commands before this one returns.
                 Application.DoEvents()
@@ -712,8 +712,7 @@ Module Kalatel_MIC_400_Module
         End Sub
         ''' <summary>
         ''' The two AddCommand calls transmit open alone, then open and close together.
-        ''' RemoveCommand does not transmit, so the last frames sent hold both commands until the
-        ''' next wheel transmission.
+        ''' RemoveCommand does not transmit, so the wheel is sent again once both are removed.
         ''' </summary>
         Public Sub AutoIris() Implements Control.AutoIris
 
@@ -721,6 +720,7 @@ Module Kalatel_MIC_400_Module
             AddCommand(KalIrisClose, 1)
             RemoveCommand(KalIrisOpen)
             RemoveCommand(KalIrisClose)
+            SendWheel()
 
         End Sub
         Public Sub ManualIris() Implements Control.ManualIris
