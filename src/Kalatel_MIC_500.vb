@@ -692,7 +692,7 @@ Module Kalatel_MIC_500_Module
         End Sub
         ''' <summary>
         ''' Each AddCommand sends a pass: first with open alone, then with open and close together.
-        ''' The removals send nothing, so the cleared slots reach the camera with the next pass.
+        ''' The removals send nothing themselves, so a final pass carries the cleared slots.
         ''' </summary>
         Sub AutoIris() Implements Control.AutoIris
 
@@ -700,6 +700,7 @@ Module Kalatel_MIC_500_Module
             AddCommand(KalIrisClose, 1)
             RemoveCommand(KalIrisOpen)
             RemoveCommand(KalIrisClose)
+            SendWheel()
         End Sub
         Sub ManualIris() Implements Control.ManualIris
 
@@ -1305,7 +1306,7 @@ Module Kalatel_MIC_500_Module
             If (Val("&H" + Temp) >= 21) And (Val("&H" + Temp) <= 126) Then
                 Data = Data + Chr(Val("&H" + Temp))
                 Temp = Nothing
-                Send(&H1, &H1)
+                Communications.Transmit(Data)
             Else
                 MsgBox("Invalid Hex Values", MsgBoxStyle.OkOnly, "Info")
                 Exit Sub
