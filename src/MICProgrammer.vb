@@ -79,15 +79,19 @@ Public Class MICProgrammer
     Private Sub ReadMICFile(ByVal strFilename As String)
         Dim drRow As DataRow
         Dim strNewModel As String
+        Dim dsNewSet As New DataSet
 
         If strFilename.Length = 0 Then Exit Sub
 
-        ' Only Clear and ReadXml are under the error trap. A bad file shows "Invalid MIC file" and
-        ' keeps the previous filename. The DataSet has already been cleared by then.
+        ' Only ReadXml is under the error trap. A bad file shows "Invalid MIC file" and
+        ' keeps the previous filename and the previous file data.
         On Error GoTo RMERR
-        m_dsMicFileSet.Clear()
-        m_dsMicFileSet.ReadXml(strFilename)
+        dsNewSet.ReadXml(strFilename)
         On Error GoTo 0
+        If dsNewSet.Tables("MOTFiles") Is Nothing Then GoTo RMERR
+        If dsNewSet.Tables("MOTFiles").Rows.Count = 0 Then GoTo RMERR
+        m_dsMicFileSet.Clear()
+        m_dsMicFileSet = dsNewSet
 
         m_strMicFilename = strFilename
         m_ctlFileLocation.Text = m_strMicFilename
