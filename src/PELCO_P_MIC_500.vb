@@ -258,7 +258,7 @@ Module Pelco_P_MIC_500_Module
             End If
             If MessageType = MessageTypeNothing And Receive = 255 Then
                 MessageType = 2
-                Response = Receive
+                Response = Chr(Receive)
                 Exit Sub
             End If
             If MessageType = 1 Then
