@@ -434,7 +434,7 @@ Module Panasonic_MIC_500_Module
         ''' Blocks the caller, pumping Windows messages, until at least NumberOfBytes raw bytes
         ''' arrive or WaitmS passes, and returns True only in the first case. Response then holds
         ''' everything received, possibly more than asked for, and callers read fields from it by
-        ''' 1-based position.
+        ''' 1-based position. A call made while another wait runs returns False at once.
         ''' </summary>
         Public Function WaitForResponse(ByVal WaitmS As Integer, ByVal NumberOfBytes As Byte) As Boolean
             Dim CharCount2 As Integer
@@ -442,6 +442,9 @@ Module Panasonic_MIC_500_Module
 
             ' DataResponse switches ReceiveData to raw capture. It must be set before the wait and
             ' cleared after it, or an LF inside the reply would clear Response mid-wait.
+            If DataResponse = True Then
+                Exit Function
+            End If
             DataResponse = True
             Response = ""
             ' DateAndTime.Timer counts seconds since midnight, so the limit is in seconds: 500 ms
@@ -449,8 +452,8 @@ Module Panasonic_MIC_500_Module
             StartWait = DateAndTime.Timer
             While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartWait + WaitmS / 1000
                 ' DoEvents lets queued events run during the wait, including clicks that call back
-                ' into this object. A nested wait clears Response and sets DataResponse back to
-                ' False when it returns, which ends raw capture for the outer wait too.
+                ' into this object. A nested wait returns False at once and leaves Response and
+                ' DataResponse to the outer wait.
                 Application.DoEvents()
             End While
             If Len(Response) >= NumberOfBytes Then
