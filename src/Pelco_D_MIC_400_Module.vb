@@ -17,7 +17,8 @@ Module Pelco_D_MIC_400_Module
         ''' These flags stay set between calls. Up sets only the tilt flags, so a pan that is
         ''' already running goes out in the same frame until StopMic clears them all.
         ''' </summary>
-        Dim FocusFarBit, ZoomOn, ZoomOutBit, TiltOn, TiltDown, PanOn, PanRight, CloseIris, StopIris, FocusOn As Boolean
+        Dim FocusFarBit, ZoomOn, ZoomOutBit, TiltOn, TiltDown, PanOn, PanRight, CloseIris, FocusOn As Boolean
+        Dim StopIris As Boolean = True
         Dim Response As String
         Dim PreviousByte, MessageType As Byte
         Dim ReceiveCount, ResponseLength As Integer
@@ -433,8 +434,8 @@ Module Pelco_D_MIC_400_Module
             ' close or 2 for iris open, and 1 for focus near. Example: auto pan with iris open
             ' gives 18.
             If AuxQuickStart.AutoPanCheck.Checked Then BitData = BitData + 16
-            ' StopIris starts False, so until StopMic has run once, every frame carries the iris
-            ' open bit.
+            ' StopIris starts True, so only the frame sent by IrisOpen or IrisClose carries an
+            ' iris bit.
             If StopIris = False Then
                 If CloseIris Then BitData = BitData + 4 Else BitData = BitData + 2
             End If
