@@ -212,6 +212,7 @@ Module Pelco_D_MIC_412_Module
         End Sub
 
         Public Sub New()
+            StopIris = True
         End Sub
 
         Public Function GetPosition() As MICPosition Implements Control.GetPosition
@@ -375,9 +376,9 @@ Module Pelco_D_MIC_412_Module
             Dim IDPosition As Integer = 0
             Dim Temp As String = ""
             Communications.Receive(Utils.CharToHex(Receive))
-            ' Any byte of value 10 ends the current message and clears Response, whatever the
-            ' message type. A reply therefore stays in Response only until the next 10 arrives.
-            If Receive = 10 Then 'terminate flag (in this case a linefeed)
+            ' A byte of value 10 ends the current message and clears Response, except inside a
+            ' reply that WaitForResponse is still waiting to complete, where it is data.
+            If Receive = 10 And Not (MessageType = MessageTypeReply And Len(Response) < ResponseLength) Then 'terminate flag (in this case a linefeed)
                 If MessageType = MessageTypeBoot Then
                     ' The digits are taken from the three characters straight after "ID is:", and
                     ' non-digits are skipped. "ID is: 12" gives "12", and "ID is:1234" gives
@@ -449,6 +450,7 @@ Module Pelco_D_MIC_412_Module
                 ' Clearing Response here means the length test counts only bytes that arrive from
                 ' this point on.
                 Response = ""
+                ResponseLength = NumberOfBytes
                 StartTime = DateAndTime.Timer
                 ' Response fills in the background through ReceiveData while this loop spins.
                 ' DoEvents also lets UI handlers such as CancelCommsTest run meanwhile. Timer
@@ -456,6 +458,7 @@ Module Pelco_D_MIC_412_Module
                 Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < (StartTime + WaitmS / 1000) 'wiat for all of the response bytes to arrive or until WaitmS has elapsed.
                     System.Windows.Forms.Application.DoEvents()
                 Loop
+                ResponseLength = 0
                 ' Both too many and too few bytes count as failure, so one extra byte turns an
                 ' otherwise complete reply into a failed one.
                 If Len(Response) = NumberOfBytes Then
