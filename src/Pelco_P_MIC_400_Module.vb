@@ -27,7 +27,7 @@ Module Pelco_P_MIC_400_Module
         Dim PanOn As Boolean			' if pan is on or off = true or false
         Dim PanRight As Boolean			' if pan is left or right = true or false
         Dim CloseIris As Boolean		' if open or close iris is on = true or false
-        Dim StopIris As Boolean			' if open or close iris is on = true or false
+        Dim StopIris As Boolean = True	' if open or close iris is on = true or false
         Dim FocusOn As Boolean 			' if the manual lens control is on or not = true or false
         ''' <summary>
         ''' Shared buffer: ReceiveData fills it, and WaitForResponse and the readers below take
@@ -453,6 +453,7 @@ Module Pelco_P_MIC_400_Module
             Dim Counter As Integer
             Dim Checksum As Integer
             CameraAddress = Val(Camset.CurrentAddress.Text)
+            If Val(CameraAddress) < 1 Then Exit Function
 
             ' Frame layout: start byte 160, wire address, the four body bytes, end byte 175, then
             ' the checksum. The wire address is one less than the number in CurrentAddress, so
