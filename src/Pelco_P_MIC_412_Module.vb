@@ -134,7 +134,7 @@ Module Pelco_P_MIC_412_Module
         Private PanOn As Boolean
         Private PanRight As Boolean
         Private CloseIris As Boolean
-        Private StopIris As Boolean
+        Private StopIris As Boolean = True
         Private FocusOn As Boolean
 
         ''' <summary>
@@ -283,7 +283,7 @@ Module Pelco_P_MIC_412_Module
             ElseIf (MessageType = MessageTypeNothing) And (Receive = &HFF) Then
                 ' A 0xFF while no message is in progress also starts a reply.
                 MessageType = MessageTypeReply
-                Response = Receive
+                Response = Chr(Receive)
                 Exit Sub
             ElseIf MessageType = MessageTypeBoot Then
                 ' Only printable bytes 32 to 127 are kept in boot text, but every byte is counted.
