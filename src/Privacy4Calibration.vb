@@ -7,14 +7,19 @@ Public Class Privacy4Calibration
 
     Private Sub Privacy4ParameterCalibrationButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Privacy4ParameterCalibrationButton.Click
         Dim Privacy4ByteValue1, Privacy4ByteValue2 As Byte
-        ' Val reads the text as hex. Text above FF, such as "100", does not fit a Byte and throws
-        ' here, because this handler has no error trap.
+        ' Val reads the text as hex. Text above FF, such as "100", does not fit a Byte, and the
+        ' error trap then shows a message and sends nothing.
+        On Error GoTo ErrorHandler
         Privacy4ByteValue1 = Val("&H" + Privacy4ParameterCalibrationValueByte1Text.Text)
         Privacy4ByteValue2 = Val("&H" + Privacy4ParameterCalibrationValueByte2Text.Text)
+        On Error GoTo 0
 
         ' The register bytes are whatever the combo handler last stored. If no item has been
         ' picked yet, they are whatever Camset already held.
         Camset.Protocol.Privacy4ExtendedCommand(Camset.Privacy4SettingByte1, Camset.Privacy4SettingByte2, Privacy4ByteValue1, Privacy4ByteValue2)
+        Exit Sub
+ErrorHandler:
+        MsgBox("Invalid Command, data should be single bytes per input box represented in HEX", MsgBoxStyle.OkOnly, "Error")
     End Sub
 
     Private Sub Privacy4ParameterCallibrationSettingCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Privacy4ParameterCallibrationSettingCombo.SelectedIndexChanged
