@@ -1,9 +1,11 @@
 Public Class SettingsCamera
     Private Sub ApplyLensRecalButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyLensRecalButton.Click
-        If (Len(LensRecalInactivityText.Text) <> 0) And IsNumeric(LensRecalInactivityText.Text) Then
-            If (Len(LensRecalPeriodText.Text) <> 0) And IsNumeric(LensRecalPeriodText.Text) Then
-                ' CByte rounds fractions (Val "2.6" gives 3) and throws if the value falls outside
-                ' 0 to 255, such as "300" or "-1", although IsNumeric accepts both.
+        If (Len(LensRecalInactivityText.Text) <> 0) AndAlso IsNumeric(LensRecalInactivityText.Text) _
+        AndAlso Val(LensRecalInactivityText.Text) >= -0.5 AndAlso Val(LensRecalInactivityText.Text) < 255.5 Then
+            If (Len(LensRecalPeriodText.Text) <> 0) AndAlso IsNumeric(LensRecalPeriodText.Text) _
+            AndAlso Val(LensRecalPeriodText.Text) >= -0.5 AndAlso Val(LensRecalPeriodText.Text) < 255.5 Then
+                ' CByte rounds fractions (Val "2.6" gives 3). Values that round outside 0 to 255,
+                ' such as "300" or "-1", pass IsNumeric and are refused by the range tests above.
                 Camset.Protocol.SetLensRecal(CByte(Val(LensRecalInactivityText.Text)), CByte(Val(LensRecalPeriodText.Text)))
             Else
                 MsgBox("Recal Period not set or invalid", , "Info")
