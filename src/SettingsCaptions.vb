@@ -6,8 +6,13 @@ Public Class SettingsCaptions
     End Sub
 
     Private Sub SetPresetCapButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetPresetCapButton.Click
-        ' Empty or non-numeric text gives 0, and values outside 0 to 255 throw OverflowException.
-        Camset.Protocol.SetCaptions(CByte(Val(PresetCaptionNoText.Text)), CaptionText.Text)
+        ' Empty, non-numeric and out-of-range text (outside 1 to 255) is reported instead of sent.
+        Dim PresetNo As Double = Math.Round(Val(PresetCaptionNoText.Text))
+        If IsNumeric(PresetCaptionNoText.Text) And PresetNo >= 1 And PresetNo <= 255 Then
+            Camset.Protocol.SetCaptions(CByte(PresetNo), CaptionText.Text)
+        Else
+            MsgBox("Invalid Preset Number", MsgBoxStyle.OkOnly, "Info")
+        End If
     End Sub
 
     Private Sub SetAllPresetCapButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetAllPresetCapButton.Click
@@ -63,9 +68,9 @@ Public Class SettingsCaptions
     End Sub
 
     Private Sub SetSectorInfoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetSectorInfoButton.Click
-        If IsNumeric(SectorNoText.Text) And Len(SectorNoText.Text) > 0 Then
-            If IsNumeric(SectorStartText.Text) And Len(SectorStartText.Text) > 0 Then
-                If IsNumeric(SectorEndText.Text) And Len(SectorEndText.Text) > 0 Then
+        If IsNumeric(SectorNoText.Text) And Len(SectorNoText.Text) > 0 And Math.Round(Val(SectorNoText.Text)) >= 0 And Math.Round(Val(SectorNoText.Text)) <= 255 Then
+            If IsNumeric(SectorStartText.Text) And Len(SectorStartText.Text) > 0 And Math.Round(Val(SectorStartText.Text)) >= 0 And Math.Round(Val(SectorStartText.Text)) <= 255 Then
+                If IsNumeric(SectorEndText.Text) And Len(SectorEndText.Text) > 0 And Math.Round(Val(SectorEndText.Text)) >= 0 And Math.Round(Val(SectorEndText.Text)) <= 255 Then
                     Camset.Protocol.SetSectorInformation(CByte(Val(SectorNoText.Text)), CByte(Val(SectorStartText.Text)), CByte(Val(SectorEndText.Text)))
                 Else
                     MsgBox("Invalid End Value", MsgBoxStyle.OkOnly, "Info")
