@@ -73,34 +73,38 @@ Public Class SettingsSonySet
         Camset.SaveDialog.Title = "Save a SonySet File"
         Camset.SaveDialog.FileName = ""
         Camset.SaveDialog.InitialDirectory = Application.StartupPath() & "\SonySet\"
-        If Camset.SaveDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            mySonySetDataSet.Tables.Clear()
-            For l = 0 To 9
-                ' Table names are Preset1 to Preset10, one-based, while l and i stay zero-based
-                ' for the protocol calls. The load handler looks tables up by the same names, so
-                ' both must keep this naming.
-                Call mySonySetDataSet.Tables.Add("Preset" & Format(l + 1, ""))
-                Call mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).Columns.Add("CommandString")
-                Call mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).Columns.Add("OptionString")
-                Call mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).Columns.Add("OptionValue")
-                For i = 0 To 9
-                    ' This reads all 100 slots, ten commands for each of ten presets, from the
-                    ' unit before anything is written to the file.
-                    mySonySetCommand = Camset.Protocol.ReadSonySetCommand(l, i)
-                    mySetStrings = SonySetCommandToStrings(mySonySetCommand)
-                    myRow = mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).NewRow
-                    With myRow
-                        .Item("CommandString") = mySetStrings.CommandString
-                        .Item("OptionString") = mySetStrings.OptionString
-                        .Item("OptionValue") = mySetStrings.OptionValue
-                    End With
-                    mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).Rows.Add(myRow)
+        Try
+            If Camset.SaveDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+                mySonySetDataSet.Tables.Clear()
+                For l = 0 To 9
+                    ' Table names are Preset1 to Preset10, one-based, while l and i stay zero-based
+                    ' for the protocol calls. The load handler looks tables up by the same names, so
+                    ' both must keep this naming.
+                    Call mySonySetDataSet.Tables.Add("Preset" & Format(l + 1, ""))
+                    Call mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).Columns.Add("CommandString")
+                    Call mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).Columns.Add("OptionString")
+                    Call mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).Columns.Add("OptionValue")
+                    For i = 0 To 9
+                        ' This reads all 100 slots, ten commands for each of ten presets, from the
+                        ' unit before anything is written to the file.
+                        mySonySetCommand = Camset.Protocol.ReadSonySetCommand(l, i)
+                        mySetStrings = SonySetCommandToStrings(mySonySetCommand)
+                        myRow = mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).NewRow
+                        With myRow
+                            .Item("CommandString") = mySetStrings.CommandString
+                            .Item("OptionString") = mySetStrings.OptionString
+                            .Item("OptionValue") = mySetStrings.OptionValue
+                        End With
+                        mySonySetDataSet.Tables.Item("Preset" & Format(l + 1, "")).Rows.Add(myRow)
+                    Next
                 Next
-            Next
-            ' The schema is written with the data so ReadXml rebuilds all ten tables with their
-            ' three columns.
-            Call mySonySetDataSet.WriteXml(Camset.SaveDialog.FileName, XmlWriteMode.WriteSchema)
-        End If
+                ' The schema is written with the data so ReadXml rebuilds all ten tables with their
+                ' three columns.
+                Call mySonySetDataSet.WriteXml(Camset.SaveDialog.FileName, XmlWriteMode.WriteSchema)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, vbOKOnly, "Info")
+        End Try
         SaveSonySetFileButton.Text = "Save Table from MIC to File"
         SaveSonySetFileButton.Enabled = True
         Exit Sub
