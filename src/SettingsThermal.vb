@@ -127,10 +127,10 @@ Public Class SettingsThermal
 
     Private Sub ThermalContrastButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ThermalContrastButton.Click
 
-        If IsNumeric(ThermalContrastText.Text) Then
+        If IsNumeric(ThermalContrastText.Text) AndAlso Val(ThermalContrastText.Text) >= 0 Then
 
-            ' IsNumeric has already accepted the whole text, so Val reads the full number. Only
-            ' the upper limit from the "0 to 256" label is tested here.
+            ' IsNumeric has already accepted the whole text, so Val reads the full number. Negative
+            ' values are refused above; the upper limit from the "0 to 256" label is tested here.
             If (Val(ThermalContrastText.Text)) <= 256 Then
 
                 ' CInt rounds halves to even, so "128.5" is sent as 128 and "129.5" as 130.
@@ -146,7 +146,7 @@ Public Class SettingsThermal
 
     Private Sub ThermalBrightnessButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ThermalBrightnessButton.Click
 
-        If IsNumeric(ThermalBrightnessText.Text) Then
+        If IsNumeric(ThermalBrightnessText.Text) AndAlso Val(ThermalBrightnessText.Text) >= 0 Then
 
             ' The limit matches the "0 to 16383" label on the form. If one changes, the other must
             ' change too.
