@@ -391,8 +391,8 @@ Public Class VCL_MIC_412
         Response = ""
         StartTime = DateAndTime.Timer
         ' DateAndTime.Timer counts seconds, so WaitmS is divided by 1000. Example: 500 gives a
-        ' limit of StartTime + 0.5.
-        Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartTime + WaitmS / 1000
+        ' limit of 0.5 seconds elapsed, measured across midnight.
+        Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < WaitmS / 1000
             System.Windows.Forms.Application.DoEvents()
         Loop
         If Len(Response) >= NumberOfBytes Then
@@ -2069,12 +2069,13 @@ Public Class VCL_MIC_412
         Dim Hours As Integer
 
         ' Hours holds the minutes entered in HomeMinutesText. After an invalid entry the message
-        ' is shown but Hours stays 0, and that value is still sent. Val of "12.7" is rounded to
+        ' is shown and nothing is sent. Val of "12.7" is rounded to
         ' 13.
         If IsNumeric(SettingsControl.HomeMinutesText.Text) And Len(SettingsControl.HomeMinutesText.Text) > 0 Then
             Hours = Val(SettingsControl.HomeMinutesText.Text)
         Else
             MsgBox("Minutes value not valid", MsgBoxStyle.OkOnly, "Info")
+            Exit Sub
         End If
 
         If Hours > 255 Then MsgBox("This home time is too large, please enter a value up to 255 minutes.", MsgBoxStyle.OkOnly, "Info") : Exit Sub
@@ -2092,6 +2093,7 @@ Public Class VCL_MIC_412
             Hours = Val(SettingsControl.HomeMinutesText.Text)
         Else
             MsgBox("Minutes value not valid", MsgBoxStyle.OkOnly, "Info")
+            Exit Sub
         End If
 
         If Hours > 255 Then MsgBox("This home time is too large, please enter a value up to 255 minutes.", MsgBoxStyle.OkOnly, "Info") : Exit Sub
