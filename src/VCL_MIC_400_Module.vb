@@ -458,9 +458,9 @@ Module VCL_MIC_400_Module
             For BytesSent = 1 To Len(Command) - 1
                 CheckSum = CheckSum Xor Asc(Mid(Command, BytesSent, 1))
             Next BytesSent
-            ' CheckSum is a Byte. When the XOR is already 128 or more, this sum passes 255 and
-            ' raises OverflowException under default overflow checking.
-            CheckSum = CheckSum + 128
+            ' CheckSum is a Byte, so the 128 is applied with Xor. This gives the same byte as a
+            ' wrapping sum when the XOR is already 128 or more.
+            CheckSum = CheckSum Xor 128
             If CheckSum = Asc(Mid(Command, Len(Command), 1)) Then
                 CheckCS = True
             Else
@@ -480,7 +480,7 @@ Module VCL_MIC_400_Module
             StartTime = DateAndTime.Timer
             ' DoEvents keeps the window responsive during the wait. It also lets other handlers
             ' run and send their own commands before this caller has its reply.
-            Do Until (Len(Response) >= NumberOfBytes) Or (DateAndTime.Timer >= StartTime + WaitmS / 1000)
+            Do Until (Len(Response) >= NumberOfBytes) Or (((DateAndTime.Timer - StartTime + 86400) Mod 86400) >= WaitmS / 1000)
                 Application.DoEvents()
             Loop
             If Len(Response) >= NumberOfBytes Then
@@ -2011,9 +2011,8 @@ Module VCL_MIC_400_Module
         End Sub
 
         ''' <summary>
-        ''' If the text is not a number, the message is shown but Minutes is still 0, and the frame
-        ''' below is still sent with 0 minutes. The third byte here is 1, where SetAutoHomeTime
-        ''' sends 0.
+        ''' If the text is not a number, the message is shown and no frame is sent. The third byte
+        ''' here is 1, where SetAutoHomeTime sends 0.
         ''' </summary>
         Public Sub SetAutoHomePreset() Implements Control.SetAutoHomePreset
             Dim Minutes As Integer
@@ -2021,6 +2020,7 @@ Module VCL_MIC_400_Module
                 Minutes = Val(SettingsControl.HomeMinutesText.Text)
             Else
                 MsgBox("Minutes value not valid", vbOKOnly, "Info")
+                Exit Sub
             End If
             If Minutes > 255 Then
                 MsgBox("This home time is too large, please enter a value up to 255 minutes.", vbOKOnly, "Info")
@@ -2039,6 +2039,7 @@ Module VCL_MIC_400_Module
                 Minutes = Val(SettingsControl.HomeMinutesText.Text)
             Else
                 MsgBox("Minutes value not valid", vbOKOnly, "Info")
+                Exit Sub
             End If
             If Minutes > 255 Then
                 MsgBox("This home time is too large, please enter a value up to 255 minutes.", vbOKOnly, "Info")
