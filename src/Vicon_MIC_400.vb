@@ -296,9 +296,8 @@ Public Class Vicon_MIC_400
         For X = 1 To Len(Command) - 1
             CalcCS = CalcCS Xor Asc(Mid(Command, X, 1))
         Next
-        ' The sum is stored in a Byte, so it fits only while the XOR of the body is below 0x80.
-        CalcCS = CalcCS + 128
-        If CalcCS = Asc(Mid(Command, Len(Command), 1)) Then CheckCS = True
+        ' The sum is compared as an Integer, so a body whose XOR is 0x80 or more never matches.
+        If CalcCS + 128 = Asc(Mid(Command, Len(Command), 1)) Then CheckCS = True
     End Function
 
     ''' <summary>
@@ -1250,10 +1249,10 @@ Public Class Vicon_MIC_400
         TestCancelled = False
 
         For RepNumber = 1 To Reps
-            Data = "H"
-            Send(Data)
-
             If Not TestCancelled Then
+                Data = "H"
+                Send(Data)
+
                 ' This test uses a fixed one-second wait instead of Camset.DefaultWait.
                 If WaitForResponse(1000) Then
                     If CheckCS(Response) Then
@@ -1557,6 +1556,8 @@ Public Class Vicon_MIC_400
                         Data = Data & Mid(ResponseText, 6, 2)
                     Else
                         MsgBox("File Contains Errors", MsgBoxStyle.OkOnly, "Error")
+                        StreamReader.Close()
+                        Exit Sub
                     End If
                 Next
             End If
