@@ -35,12 +35,13 @@ Public Class Video
     Private Connected As Boolean                            'is true after connection to DTC Bosch has been established
 
     ''' <summary>
-    ''' Results 0 and 7 are both taken as success. Connected is set only once a stream is attached,
-    ''' so with no video input the window stays open but closing it does not disconnect.
+    ''' Results 0 and 7 are both taken as success. Connected is set on success, so with no video
+    ''' input the window stays open and closing it still disconnects.
     ''' </summary>
     Sub OnConnectResult(ByVal Result As Device.ConnectResultEnum, ByVal URL As String, ByVal ConnectionProxy As DeviceProxy)
         DeviceProxy = ConnectionProxy
         If Result = 0 Or Result = 7 Then
+            Connected = True
 
             If DeviceProxy.VideoInputs.Count > 0 Then
 
@@ -70,8 +71,8 @@ Public Class Video
     End Sub
 
     Private Sub Video_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' DeviceProxy is set on every connect result, but it is disconnected only when a stream
-        ' was attached.
+        ' DeviceProxy is set on every connect result, but it is disconnected only after a
+        ' successful connect.
         If (Connected) Then
             DeviceProxy.Disconnect()
             DeviceProxy = Nothing
@@ -233,7 +234,11 @@ Public Class Video
                 ' adding 90 on the right half or 270 on the left maps the result to 0 to 360
                 ' clockwise from up. Example on a 400x300 control: (300,150) gives 0+90 = 90,
                 ' right; (200,250) gives -90+270 = 180, down.
-                VectorAngle = CInt(Math.Atan(((IPVideo.Height / 2) - CursorPosition.Y) / ((IPVideo.Width / 2) - CursorPosition.X)) * 180 / Math.PI)
+                If CursorPosition.X = IPVideo.Width / 2 AndAlso CursorPosition.Y = IPVideo.Height / 2 Then
+                    VectorAngle = 0
+                Else
+                    VectorAngle = CInt(Math.Atan(((IPVideo.Height / 2) - CursorPosition.Y) / ((IPVideo.Width / 2) - CursorPosition.X)) * 180 / Math.PI)
+                End If
                 If CursorPosition.X > IPVideo.Width / 2 Then
                     VectorAngle += 90
                 Else
