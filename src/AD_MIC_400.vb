@@ -463,7 +463,7 @@ Module AD_MIC_400_Module
             ' Microsoft.VisualBasic.Timer counts seconds, so 500 ms is 0.5. DoEvents keeps the
             ' form running during the wait, which means button clicks such as the cancel for the
             ' comms test are handled in the middle of this loop.
-            Do While Len(Response) < NumberOfBytes And Microsoft.VisualBasic.Timer < Start + WaitmS / 1000
+            Do While Len(Response) < NumberOfBytes And ((Microsoft.VisualBasic.Timer - Start + 86400) Mod 86400) < WaitmS / 1000
                 System.Windows.Forms.Application.DoEvents()
             Loop
 

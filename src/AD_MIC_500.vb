@@ -331,7 +331,7 @@ Module AD_MIC_500_Module
 
             ' Timer is seconds since midnight as a Double, which is why WaitmS is divided by 1000.
             Start = DateAndTime.Timer
-            While ((Len(Response) < NumberOfBytes) And (DateAndTime.Timer < Start + (WaitmS / 1000)))
+            While ((Len(Response) < NumberOfBytes) And (((DateAndTime.Timer - Start + 86400) Mod 86400) < (WaitmS / 1000)))
                 ' DoEvents keeps the form processing messages during the wait, so other UI
                 ' handlers can run before this returns.
                 Application.DoEvents()

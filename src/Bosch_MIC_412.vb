@@ -387,8 +387,8 @@ Module Bosch_MIC_412_Module
       TimeOut = DateAndTime.Timer
 
       ' DateAndTime.Timer is in seconds since midnight, so WaitmS is converted to seconds; 500 ms
-      ' adds 0.5.
-      Do Until ResponseSaved = True Or DateAndTime.Timer >= TimeOut + (WaitmS / 1000)
+      ' gives 0.5.
+      Do Until ResponseSaved = True Or ((DateAndTime.Timer - TimeOut + 86400) Mod 86400) >= (WaitmS / 1000)
         ' DoEvents keeps the form processing messages while polling, so other button handlers can
         ' run inside this wait.
         Application.DoEvents()

@@ -235,9 +235,9 @@ PortError:
     Public Sub Delay(ByVal mSec As Integer)
         Dim dblSecs As Double
         dblSecs = DateAndTime.Timer
-        ' Timer counts seconds, so 500 ms waits until the start value + 0.5. DoEvents keeps events
-        ' running meanwhile.
-        Do While DateAndTime.Timer < dblSecs + mSec / 1000
+        ' Timer counts seconds, so 500 ms waits until 0.5 s have elapsed, taken modulo one day so a
+        ' wait that crosses midnight still ends. DoEvents keeps events running meanwhile.
+        Do While ((DateAndTime.Timer - dblSecs + 86400) Mod 86400) < mSec / 1000
             Application.DoEvents()
         Loop
     End Sub

@@ -562,8 +562,8 @@ Public Class FV_MIC_400
 
     Public Function WaitForResponse(ByVal WaitmS As Integer) As Boolean
 
-        ' Timer is in seconds and WaitmS is in milliseconds, so the limit is StartTime plus WaitmS
-        ' / 1000.
+        ' Timer is in seconds and WaitmS is in milliseconds, so the limit is WaitmS / 1000 seconds
+        ' elapsed since StartTime.
         Dim StartTime As Double
 
         ' In four-wire and half-duplex modes this waits for ReceiveData to mark a full reply. In
@@ -579,7 +579,7 @@ Public Class FV_MIC_400
 
             ' DoEvents lets the serial receive handler and button clicks run during the wait. This
             ' is how CancelCommsTest can set TestCancelled in the middle of a test.
-            Do Until ResponseSaved = True Or DateAndTime.Timer >= (StartTime + (WaitmS / 1000))
+            Do Until ResponseSaved = True Or ((DateAndTime.Timer - StartTime + 86400) Mod 86400) >= (WaitmS / 1000)
 
                 Application.DoEvents()
 
@@ -594,7 +594,7 @@ Public Class FV_MIC_400
             'run a delay
             StartTime = DateAndTime.Timer
 
-            Do Until DateAndTime.Timer >= (StartTime + 0.05)
+            Do Until ((DateAndTime.Timer - StartTime + 86400) Mod 86400) >= 0.05
 
                 Application.DoEvents()
 

@@ -436,11 +436,11 @@ Module FV_MIC_500_Module
             ' WaitmS says, and the function ends with the default False. Every caller that parses
             ' a reply therefore does nothing in this mode.
             If CamsetSettings.TwoWire.Checked Then
-                While DateAndTime.Timer < StartTime + 0.05
+                While ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < 0.05
                     Application.DoEvents()
                 End While
             Else
-                While DateAndTime.Timer < StartTime + (WaitmS / 1000)
+                While ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < (WaitmS / 1000)
                     Application.DoEvents()
                     ' A saved reply with a different command letter is not taken. It stays saved
                     ' until the next line feed clears it.

@@ -388,7 +388,7 @@ Dim TiltSpeed As Integer
 
         StartTime = DateAndTime.Timer
         ' Timer counts seconds since midnight, so WaitmS is converted: 500 becomes 0.5 s.
-        Do Until Len(Response) >= NumberOfBytes Or DateAndTime.Timer >= StartTime + (WaitmS / 1000)
+        Do Until Len(Response) >= NumberOfBytes Or ((DateAndTime.Timer - StartTime + 86400) Mod 86400) >= (WaitmS / 1000)
             ' DoEvents lets queued UI events run inside the wait, so other handlers can run and
             ' transmit before this returns.
             Application.DoEvents()

@@ -399,7 +399,7 @@ Module Kalatel_MIC_500_Module
             ' Timer gives seconds since midnight as a Double, which is why WaitmS is divided by
             ' 1000.
             Start = DateAndTime.Timer
-            Do Until (Len(Response) >= NumberOfBytes) Or DateAndTime.Timer >= (Start + (WaitmS / 1000))
+            Do Until (Len(Response) >= NumberOfBytes) Or ((DateAndTime.Timer - Start + 86400) Mod 86400) >= (WaitmS / 1000)
                 ' Pumping messages keeps serial input and the UI running during the wait, so other
                 ' handlers can run before this returns.
                 Application.DoEvents()

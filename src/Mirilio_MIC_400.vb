@@ -448,7 +448,7 @@ Module Mirilio_MIC_400_Module
                 ' Timer is seconds since midnight, so WaitmS is converted to seconds; 250 waits
                 ' 0.25 s.
                 EndTimer = Microsoft.VisualBasic.Timer
-                Do While ResponseSaved = False And Microsoft.VisualBasic.Timer < (EndTimer + (WaitmS / 1000))
+                Do While ResponseSaved = False And ((Microsoft.VisualBasic.Timer - EndTimer + 86400) Mod 86400) < (WaitmS / 1000)
                     Application.DoEvents()
                 Loop
                 Return ResponseSaved
@@ -457,7 +457,7 @@ Module Mirilio_MIC_400_Module
                 ' left as it was, and the function returns False, so callers never parse a reply
                 ' in this mode.
                 EndTimer = Microsoft.VisualBasic.Timer
-                Do While Microsoft.VisualBasic.Timer < (EndTimer + 0.05)
+                Do While ((Microsoft.VisualBasic.Timer - EndTimer + 86400) Mod 86400) < 0.05
                     Application.DoEvents()
                 Loop
             End If

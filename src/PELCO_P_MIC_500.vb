@@ -288,7 +288,7 @@ Module Pelco_P_MIC_500_Module
                 TimeIn = DateAndTime.Timer
                 ' Timer counts seconds as a Double, so WaitmS is divided by 1000. For example, 200
                 ' gives a 0.2 s window.
-                Do Until Len(Response) >= NumberOfBytes Or DateAndTime.Timer >= TimeIn + (WaitmS / 1000)
+                Do Until Len(Response) >= NumberOfBytes Or ((DateAndTime.Timer - TimeIn + 86400) Mod 86400) >= (WaitmS / 1000)
                     Application.DoEvents()
                 Loop
                 ' On success the raw reply is shown on the status label as comma-separated hex,
@@ -306,7 +306,7 @@ Module Pelco_P_MIC_500_Module
                 ' In two-wire mode there is no reply to collect. It just pauses 50 ms and returns
                 ' the default False.
                 TimeIn = DateAndTime.Timer
-                Do Until DateAndTime.Timer >= TimeIn + 0.05
+                Do Until ((DateAndTime.Timer - TimeIn + 86400) Mod 86400) >= 0.05
                     Application.DoEvents()
                 Loop
             End If

@@ -432,7 +432,7 @@ Public Class Panasonic_MIC_400
         ' only bytes that arrived after this line.
         Response = ""
         TimeNow = DateAndTime.Timer
-        Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < TimeNow + (WaitmS / 1000)
+        Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - TimeNow + 86400) Mod 86400) < (WaitmS / 1000)
             ' DoEvents lets other UI handlers run. A command started from one of them also calls
             ' WaitForResponse, which clears Response and resets DataResponse before this loop
             ' ends.

@@ -448,9 +448,9 @@ Module Panasonic_MIC_500_Module
             DataResponse = True
             Response = ""
             ' DateAndTime.Timer counts seconds since midnight, so the limit is in seconds: 500 ms
-            ' adds 0.5.
+            ' gives 0.5.
             StartWait = DateAndTime.Timer
-            While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartWait + WaitmS / 1000
+            While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - StartWait + 86400) Mod 86400) < WaitmS / 1000
                 ' DoEvents lets queued events run during the wait, including clicks that call back
                 ' into this object. A nested wait returns False at once and leaves Response and
                 ' DataResponse to the outer wait.

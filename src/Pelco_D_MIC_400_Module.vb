@@ -334,10 +334,10 @@ Module Pelco_D_MIC_400_Module
                 Response = ""
                 Timeout = DateAndTime.Timer
                 ' DateAndTime.Timer counts seconds since midnight, so WaitmS is turned into
-                ' seconds. Example: 250 ms waits until Timer passes the start plus 0.25. DoEvents
+                ' seconds. Example: 250 ms waits until 0.25 s have passed since the start. DoEvents
                 ' keeps the forms working during the wait, and it is also how a cancel click
                 ' reaches TestCancelled.
-                Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < Timeout + (WaitmS / 1000)
+                Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - Timeout + 86400) Mod 86400) < (WaitmS / 1000)
                     Application.DoEvents()
                 Loop
                 ' Success needs exactly NumberOfBytes. A short reply, or one that grew past the
@@ -353,7 +353,7 @@ Module Pelco_D_MIC_400_Module
                 End If
             Else
                 Timeout = DateAndTime.Timer
-                Do While DateAndTime.Timer < Timeout + (50 / 1000)
+                Do While ((DateAndTime.Timer - Timeout + 86400) Mod 86400) < (50 / 1000)
                     Application.DoEvents()
                 Loop
             End If

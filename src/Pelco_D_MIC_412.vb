@@ -455,7 +455,7 @@ Module Pelco_D_MIC_412_Module
                 ' Response fills in the background through ReceiveData while this loop spins.
                 ' DoEvents also lets UI handlers such as CancelCommsTest run meanwhile. Timer
                 ' counts seconds, so WaitmS is divided by 1000.
-                Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < (StartTime + WaitmS / 1000) 'wiat for all of the response bytes to arrive or until WaitmS has elapsed.
+                Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < WaitmS / 1000 'wiat for all of the response bytes to arrive or until WaitmS has elapsed.
                     System.Windows.Forms.Application.DoEvents()
                 Loop
                 ResponseLength = 0
@@ -472,7 +472,7 @@ Module Pelco_D_MIC_412_Module
                 End If
             Else
                 StartTime = DateAndTime.Timer
-                Do While DateAndTime.Timer < (StartTime + (0.05)) 'wait 50mS to allow the mic to do whatever it is doing
+                Do While ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < (0.05) 'wait 50mS to allow the mic to do whatever it is doing
                     System.Windows.Forms.Application.DoEvents()
                 Loop
             End If

@@ -497,7 +497,7 @@ Module Pelco_D_MIC_500_Module
                 StartTime = DateAndTime.Timer
 
                 ' wait until the reply is complete or the time is up
-                While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartTime + WaitmS / 1000
+                While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < WaitmS / 1000
                     Application.DoEvents()
                 End While
 
@@ -521,7 +521,7 @@ Module Pelco_D_MIC_500_Module
                 ' default value of False, so every caller that branches on Send takes its failure
                 ' path.
                 StartTime = DateAndTime.Timer
-                While DateAndTime.Timer < StartTime + 0.05
+                While ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < 0.05
                     Application.DoEvents()
                 End While
 

@@ -354,7 +354,7 @@ Module Pelco_P_MIC_400_Module
                 ' The result is True only when exactly NumberOfBytes characters are present. A
                 ' longer reply returns False. Example: WaitmS 200 ends the loop 0.2 s after
                 ' StartTime.
-                Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartTime + WaitmS / 1000
+                Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < WaitmS / 1000
                     Application.DoEvents()
                 Loop
                 If Len(Response) = NumberOfBytes Then
@@ -370,7 +370,7 @@ Module Pelco_P_MIC_400_Module
                 ' In two-wire mode nothing is read. The call only pauses 50 ms and returns the
                 ' default False.
                 StartTime = DateAndTime.Timer
-                Do While DateAndTime.Timer < StartTime + 0.05
+                Do While ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < 0.05
                     Application.DoEvents()
                 Loop
             End If

@@ -307,7 +307,7 @@ Module Pelco_P_MIC_412_Module
         ''' <summary>
         ''' Waits until Response holds exactly NumberOfBytes characters or WaitmS milliseconds pass.
         ''' Response is cleared first, so bytes that arrived before the call are lost. Timer counts
-        ''' seconds, hence the division: 500 ms waits until Timer passes start + 0.5.
+        ''' seconds, hence the division: 500 ms waits until 0.5 s have passed since the start.
         ''' </summary>
         Public Function WaitForResponse(ByVal WaitmS As Integer, ByVal NumberOfBytes As Byte) As Boolean
             Dim WaitTime As Double
@@ -317,7 +317,7 @@ Module Pelco_P_MIC_412_Module
             If (CamsetSettings.TwoWire.Checked = False) Then
                 Response = ""
                 WaitTime = DateAndTime.Timer
-                While Len(Response) < NumberOfBytes And DateAndTime.Timer < WaitTime + WaitmS / 1000
+                While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - WaitTime + 86400) Mod 86400) < WaitmS / 1000
                     ' DoEvents keeps the forms responsive and lets queued events run while
                     ' waiting.
                     Application.DoEvents()
@@ -336,7 +336,7 @@ Module Pelco_P_MIC_412_Module
             Else
                 ' In two-wire mode no reply is awaited; the method only pauses 50 ms.
                 WaitTime = DateAndTime.Timer
-                While DateAndTime.Timer < WaitTime + 0.05
+                While ((DateAndTime.Timer - WaitTime + 86400) Mod 86400) < 0.05
                     Application.DoEvents()
                 End While
             End If

@@ -188,7 +188,7 @@ Module Programmer
                 Status("MIC boot loader found", Color.Black)
                 Return True
             End If
-        Loop Until DateAndTime.Timer >= StartTime + 20
+        Loop Until ((DateAndTime.Timer - StartTime + 86400) Mod 86400) >= 20
 
         Status("MIC boot loader not found", Color.Red)
         Return False
@@ -215,7 +215,7 @@ Module Programmer
         Communications.Transmit(Command & vbCr)
 
         StartTime = DateAndTime.Timer
-        Do Until AnswerSaved = True Or DateAndTime.Timer >= (StartTime + (WaitmS / 1000))
+        Do Until AnswerSaved = True Or ((DateAndTime.Timer - StartTime + 86400) Mod 86400) >= (WaitmS / 1000)
             Application.DoEvents()
         Loop
 

@@ -136,7 +136,7 @@ Public Class RotationAnalyser
             ' Application.DoEvents below is what lets a Stop click clear RunPotTest and end the
             ' loop.
             While Camset.RunPotTest And _
-                  DateAndTime.Timer < Start + Duration
+                  ((DateAndTime.Timer - Start + 86400) Mod 86400) < Duration
 
                 'Get the test data
                 Camset.Protocol.PotTest()

@@ -261,7 +261,7 @@ Public Class VCL_MIC_500
 		Dim Count As Integer
 		Response = ""
 		Dim StartTime As Double = DateAndTime.Timer
-		Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < StartTime + WaitmS / 1000
+		Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < WaitmS / 1000
 			' DoEvents keeps the form's message loop running during the wait.
 			System.Windows.Forms.Application.DoEvents()
 		Loop

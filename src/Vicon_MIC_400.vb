@@ -302,7 +302,7 @@ Public Class Vicon_MIC_400
 
     ''' <summary>
     ''' Polls until ReceiveData marks a complete reply or WaitmS elapses, and returns whether one
-    ''' arrived. Timer counts seconds, hence the division: a 500 ms wait runs until StartTime + 0.5.
+    ''' arrived. Timer counts seconds, hence the division: a 500 ms wait runs 0.5 s from StartTime.
     ''' </summary>
     Public Function WaitForResponse(ByVal WaitmS As Integer) As Boolean
         Dim StartTime As Double
@@ -313,7 +313,7 @@ Public Class Vicon_MIC_400
             ResponseSaved = False
             Response = ""
             StartTime = DateAndTime.Timer
-            Do Until ResponseSaved = True Or DateAndTime.Timer >= StartTime + WaitmS / 1000
+            Do Until ResponseSaved = True Or ((DateAndTime.Timer - StartTime + 86400) Mod 86400) >= WaitmS / 1000
                 ' DoEvents keeps the message loop running during the wait. This is also where a
                 ' Cancel click can set TestCancelled.
                 Application.DoEvents()
@@ -323,7 +323,7 @@ Public Class Vicon_MIC_400
             ' In two-wire mode nothing is awaited. The call pauses 50 ms and falls out without a
             ' return value, which is False, so every caller takes its no-reply branch.
             StartTime = DateAndTime.Timer
-            Do Until DateAndTime.Timer >= StartTime + 50 / 1000
+            Do Until ((DateAndTime.Timer - StartTime + 86400) Mod 86400) >= 50 / 1000
                 Application.DoEvents()
             Loop
         End If

@@ -472,7 +472,7 @@ Public Class Panasonic_MIC_412
         Response = ""
 
         MIC_Timer = DateAndTime.Timer
-        Do While Len(Response) < NumberOfBytes And DateAndTime.Timer < MIC_Timer + (WaitmS / 1000)
+        Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - MIC_Timer + 86400) Mod 86400) < (WaitmS / 1000)
             ' DoEvents keeps the form responsive during the wait, so other buttons can be clicked
             ' and can call back into this class before this call returns.
             Application.DoEvents()
