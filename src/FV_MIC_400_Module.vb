@@ -540,11 +540,9 @@ Public Class FV_MIC_400
             CommandCheckSum = CommandCheckSum Xor Asc(Mid(Command, Count, 1))
         Next
 
-        ' This is the same +128 rule that Send uses. The result is compared with the final
-        ' character.
-        CommandCheckSum = CommandCheckSum + 128
-
-        If CommandCheckSum = Asc(Mid(Command, Len(Command), 1)) Then
+        ' This is the same +128 rule that Send uses. The sum is compared with the final character
+        ' as an Integer, so a frame whose XOR is 128 or more never matches.
+        If CommandCheckSum + 128 = Asc(Mid(Command, Len(Command), 1)) Then
 
             CheckCS = True
 

@@ -460,9 +460,7 @@ Module FV_MIC_412_Module
                 Y = Y Xor Asc(Mid(Command, X, 1))
             Next
 
-            Y = Y + 128
-
-            If Y = Asc(Mid(Command, Len(Command), 1)) Then
+            If Y + 128 = Asc(Mid(Command, Len(Command), 1)) Then
                 CheckCS = True
             Else
                 CheckCS = False

@@ -421,10 +421,8 @@ Module Mirilio_MIC_400_Module
             For PostString = 1 To Len(Command) - 1
                 CalculatedCS = CalculatedCS Xor Asc(Mid(Command, PostString, 1))
             Next PostString
-            ' CalculatedCS is a Byte. The characters before the checksum are expected to be below
-            ' &H80, which keeps the XOR below &H80, so adding &H80 cannot overflow.
-            CalculatedCS += &H80
-            If CalculatedCS = Asc(Mid(Command, Len(Command), 1)) Then
+            ' The sum is compared as an Integer, so a frame whose XOR is &H80 or more never matches.
+            If CalculatedCS + &H80 = Asc(Mid(Command, Len(Command), 1)) Then
                 CheckCS = True
             Else
                 CheckCS = False
