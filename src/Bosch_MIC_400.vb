@@ -28,7 +28,7 @@ Public Class Bosch_MIC_400
     Private PanOn As Boolean                                    'Current Pan Status
     Private PanRight As Boolean                                 'Indicates if Pan right selected
     Private CloseIris As Boolean                                'Indicates if Iris close selected
-    Private StopIris As Boolean                                 'Indicates if iris is being stopped
+    Private StopIris As Boolean = True                          'Indicates if iris is being stopped
     Private FocusOn As Boolean                                  'Indicates if Manual Focus selected
     ''' <summary>
     ''' While CommandResponse is True, ReceiveData appends every byte here. Outside a query it

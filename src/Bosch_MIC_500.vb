@@ -26,7 +26,7 @@ Module Bosch_MIC_500_Module
         Dim PanOn As Boolean
         Dim PanRight As Boolean
         Dim CloseIris As Boolean
-        Dim StopIris As Boolean
+        Dim StopIris As Boolean = True
         Dim FocusOn As Boolean
 
         'Variables for Waiting for a Response
@@ -643,8 +643,8 @@ Module Bosch_MIC_500_Module
                 ControlBits = ScaleSpeed(PanSpeed) * 8
             End If
 
-            ' StopIris starts False, and only StopMic sets it True. Until StopMic has run once,
-            ' every manual frame carries the iris-open bit.
+            ' StopIris starts True and StopMic sets it again; only IrisOpen and IrisClose clear it,
+            ' so only their frames carry an iris bit.
             If StopIris = False Then
                 If CloseIris = True Then
                     ControlBits = ControlBits + 2

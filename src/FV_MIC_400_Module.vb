@@ -21,7 +21,7 @@ Public Class FV_MIC_400
     Private PanRight As Boolean
 
     Private CloseIris As Boolean
-    Private StopIris As Boolean
+    Private StopIris As Boolean = True
     Private FocusOn As Boolean
 
 

@@ -29,7 +29,7 @@ Module FV_MIC_412_Module
         Private PanOn As Boolean
         Private PanRight As Boolean
         Private CloseIris As Boolean
-        Private StopIris As Boolean
+        Private StopIris As Boolean = True
         Private FocusOn As Boolean
         ''' <summary>
         ''' Holds the current or last reply, starting with its LF. It is cleared by WaitForResponse

@@ -29,7 +29,7 @@ Module FV_MIC_500_Module
         Private PanOn As Boolean
         Private PanRight As Boolean
         Private CloseIris As Boolean
-        Private StopIris As Boolean
+        Private StopIris As Boolean = True
         Private FocusOn As Boolean
         ''' <summary>
         ''' The frame being received, beginning with its line feed. It is emptied at each line feed,

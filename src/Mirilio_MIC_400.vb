@@ -25,7 +25,7 @@ Module Mirilio_MIC_400_Module
         Private PanOn As Boolean
         Private PanRight As Boolean
         Private CloseIris As Boolean
-        Private StopIris As Boolean
+        Private StopIris As Boolean = True
         Private FocusOn As Boolean
         ''' <summary>
         ''' The reply being assembled, starting with its LF, so payload fields are read from

@@ -20,7 +20,7 @@ Module Pelco_P_MIC_500_Module
         Dim PanOn As Boolean
         Dim PanRight As Boolean
         Dim CloseIris As Boolean
-        Dim StopIris As Boolean
+        Dim StopIris As Boolean = True
         Dim FocusOn As Boolean
         Dim Response As String 'Received response data from mic.
         Dim PreviousByte As Byte 'Used to check the end of <CrLf>

@@ -184,7 +184,7 @@ Module Pelco_D_MIC_500_Module
         Private PanOn As Boolean
         Private PanRight As Boolean
         Private CloseIris As Boolean
-        Private StopIris As Boolean
+        Private StopIris As Boolean = True
         Private FocusOn As Boolean
         Private Response As String
         ''' <summary>
@@ -653,8 +653,8 @@ Module Pelco_D_MIC_500_Module
                 ' The auto pan check adds 16 to every manual command, not just to AutoPan.
                 [Byte] += 16
             End If
-            ' StopIris starts as False, so until StopMic has run once, every manual command also
-            ' carries the iris-open value 2.
+            ' StopIris starts True and StopMic sets it again; only IrisOpen and IrisClose clear it,
+            ' so only their commands carry an iris value.
             If (Not StopIris) Then
                 If (CloseIris) Then
                     [Byte] += 4
