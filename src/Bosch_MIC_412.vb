@@ -327,7 +327,7 @@ Module Bosch_MIC_412_Module
               ' most recent ID line onward.
               Camset.BootMessage.Text = ""
 
-              Camset.CurrentAddress.Text = NewAddress
+              If NewAddress <> "" Then Camset.CurrentAddress.Text = NewAddress
             End If
 
             Camset.BootMessage.Text &= Response & vbCrLf

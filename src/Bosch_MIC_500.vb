@@ -422,7 +422,7 @@ Module Bosch_MIC_500_Module
                             ' Writing CurrentAddress also makes every later Send target the
                             ' reported address.
                             Camset.BootMessage.Text = ""
-                            Camset.CurrentAddress.Text = ItemNo
+                            If ItemNo <> "" Then Camset.CurrentAddress.Text = ItemNo
                         End If
 
                         Camset.BootMessage.Text = Camset.BootMessage.Text & Response & vbCrLf

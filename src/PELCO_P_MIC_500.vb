@@ -368,9 +368,9 @@ Module Pelco_P_MIC_500_Module
             Dim Checksum As Integer
             Dim Address As String
             Address = Val(Camset.CurrentAddress.Text)
+            If Val(Address) < 1 Then Exit Function
             ' The address box shows addresses starting at one, but the wire byte starts at zero,
-            ' so box value 1 goes out as 0. The box must hold at least 1 for this subtraction to
-            ' give a valid byte.
+            ' so box value 1 goes out as 0. A box below 1 sends nothing.
             Data = Chr(160) & Chr(Address - 1) & Data & Chr(175) 'Converts all the hex values over to a string
             Checksum = 0
             ' The XOR starts at the 0xA0 byte and includes the 0xAF end byte, so adding or moving

@@ -415,6 +415,7 @@ Module Pelco_P_MIC_412_Module
             ' applies from the next frame on. Val stops at the first non-numeric character, so
             ' "12a" becomes 12.
             Address = Val(Camset.CurrentAddress.Text)
+            If Val(Address) < 1 Then Exit Function
 
             ' Pelco P frame: start byte 0xA0, the address less one, the four payload bytes, end
             ' byte 0xAF, then a checksum. Address 1 in the box goes out as 0. Callers pass only
