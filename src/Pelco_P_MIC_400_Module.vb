@@ -316,10 +316,9 @@ Module Pelco_P_MIC_400_Module
                 End If
             ElseIf MessageType = MessageTypeNothing And Receive = RESET_PRESETS_PRESET Then
                 MessageType = MessageTypeReply
-                ' CStr turns the byte into its decimal text, so Response becomes the three
-                ' characters "255", not one byte. This branch is reached only while no message is
-                ' open.
-                Response = CStr(Receive)
+                ' The 255 is kept as the first byte of the reply. This branch is reached only while
+                ' no message is open.
+                Response = Chr(Receive)
             Else
                 If MessageType = MessageTypeBoot Then
                     ' Only printable ASCII, 20h to 7Fh, is kept in the boot text. ReceiveCount
