@@ -1967,12 +1967,9 @@ Public Class FV_MIC_400
 
         For Count = 1 To Reps
 
-            ' The command goes out before the cancel check, so repetitions after a cancel still
-            ' transmit without waiting.
-            Data = "H"
-            Send(Data)
-
             If TestCancelled = False Then
+                Data = "H"
+                Send(Data)
 
                 If WaitForResponse(1000) Then
 

@@ -1465,11 +1465,9 @@ Module Mirilio_MIC_400_Module
             Dim SensorStatus As Integer = 20
             TestCancelled = False
             For CurrentTest = 1 To Reps
-                ' The H query is sent on every repetition, even after cancelling; cancelling only
-                ' skips the wait and the display.
-                Data = "H"
-                Send(Data)
                 If TestCancelled = False Then
+                    Data = "H"
+                    Send(Data)
                     If WaitForResponse(1000) Then
                         'Successful Test
                         If CheckCS(Response) Then
