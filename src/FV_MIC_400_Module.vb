@@ -2415,6 +2415,8 @@ Public Class FV_MIC_400
                     Else
 
                         MsgBox("File Contains Errors", MsgBoxStyle.OkOnly, "Error")
+                        StreamReader.Close()
+                        Exit Sub
 
                     End If
 

@@ -1997,11 +1997,13 @@ Module FV_MIC_412_Module
                     For Loop1 = 0 To BytesToSend - 1
                         Line = File.ReadLine
                         ' Each line's address must equal its position counted from 0. A mismatch
-                        ' is reported, but the block is still sent without that byte.
+                        ' is reported and the upload stops.
                         If (BytesLoaded + Loop1) = Val("&H" & Mid(Line, 1, 4)) Then
                             Data = Data & Mid(Line, 6, 2)
                         Else
                             MsgBox("File Contains Errors", 0, "Error")
+                            File.Close()
+                            Exit Sub
                         End If
                     Next
 

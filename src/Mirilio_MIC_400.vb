@@ -1764,6 +1764,8 @@ Module Mirilio_MIC_400_Module
                             Data = Data & Mid(ValueString, 6, 2)
                         Else
                             MsgBox("File Contains Errors", 0, "Error")
+                            EEPROMDataFileIn.Close()
+                            Exit Sub
                         End If
                     Next BlankRecord
                 End If
