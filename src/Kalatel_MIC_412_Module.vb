@@ -664,11 +664,12 @@ Dim TiltSpeed As Integer
     End Sub
     Public Sub AutoIris() Implements Control.AutoIris
         ' Each AddCommand sends the wheel, so open goes out alone and then open and close
-        ' together. The two removals are not sent; they take effect with the next transmission.
+        ' together. The two removals are then sent with one more wheel.
         AddCommand(KalIrisOpen, 1)
         AddCommand(KalIrisClose, 1)
         RemoveCommand(KalIrisOpen)
         RemoveCommand(KalIrisClose)
+        SendWheel()
 
     End Sub
     Public Sub ManualIris() Implements Control.ManualIris
