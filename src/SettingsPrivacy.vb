@@ -104,7 +104,11 @@ Partial Public Class SettingsPrivacy
                     PrivacyZoneCopierProgressBar.Value = Count + 1
                 Next
                 ' Write out the Mask Data 
-                Camset.PrivacyMaskData.WriteXml(Camset.SaveDialog.FileName)
+                Try
+                    Camset.PrivacyMaskData.WriteXml(Camset.SaveDialog.FileName)
+                Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Privacy Information")
+                End Try
             End If
         Else
             MsgBox("There are no Privacy Zones to download", MsgBoxStyle.OkOnly, "Privacy Information")
