@@ -261,9 +261,10 @@ Module Pelco_D_MIC_400_Module
             ' Every byte goes to Communications.Receive before any parsing, whatever state the
             ' parser is in.
             Communications.Receive(Utils.CharToHex(Receive))
-            ' Byte 10 ends any message, whether reply or boot, and clears Response. Only boot text
-            ' is kept, added to the end of BootMessage.
-            If Receive = 10 Then
+            ' Byte 10 ends any message, whether reply or boot, and clears Response, except inside a
+            ' reply that WaitForResponse is still waiting to complete, where it is data. Only boot
+            ' text is kept, added to the end of BootMessage.
+            If Receive = 10 And Not (MessageType = MessageTypeReply And Len(Response) < ResponseLength) Then
                 If MessageType = MessageTypeBoot Then
                     ' In a boot line the address follows "ID is:". The three characters after the
                     ' colon are read and only the digits are kept, so "ID is: 12" gives "12" and
@@ -332,6 +333,7 @@ Module Pelco_D_MIC_400_Module
                 ' into it before this point is lost, and ReceiveData refills it while DoEvents
                 ' runs below.
                 Response = ""
+                ResponseLength = NumberOfBytes
                 Timeout = DateAndTime.Timer
                 ' DateAndTime.Timer counts seconds since midnight, so WaitmS is turned into
                 ' seconds. Example: 250 ms waits until 0.25 s have passed since the start. DoEvents
@@ -340,6 +342,7 @@ Module Pelco_D_MIC_400_Module
                 Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - Timeout + 86400) Mod 86400) < (WaitmS / 1000)
                     Application.DoEvents()
                 Loop
+                ResponseLength = 0
                 ' Success needs exactly NumberOfBytes. A short reply, or one that grew past the
                 ' count before this check, returns False, and Response keeps whatever arrived.
                 If Len(Response) = NumberOfBytes Then

@@ -381,9 +381,9 @@ Module Pelco_D_MIC_500_Module
             ' drops are still passed on.
             Communications.Receive(CharToHex(Receive))
 
-            ' Any received 10 ends the current message and empties Response. This includes a 10
-            ' that arrives inside a binary reply.
-            If Receive = 10 Then ' Line Feed
+            ' Any received 10 ends the current message and empties Response, except inside a reply
+            ' that WaitForResponse is still waiting to complete, where it is data.
+            If Receive = 10 And Not (MessageType = MessageTypeReply And Len(Response) < ResponseLength) Then ' Line Feed
 
                 If MessageType = MessageTypeBoot Then
 
@@ -494,12 +494,14 @@ Module Pelco_D_MIC_500_Module
                 ' Response is cleared after Send has already transmitted, so only bytes parsed
                 ' from this point onward count toward the reply.
                 Response = ""
+                ResponseLength = NumberOfBytes
                 StartTime = DateAndTime.Timer
 
                 ' wait until the reply is complete or the time is up
                 While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - StartTime + 86400) Mod 86400) < WaitmS / 1000
                     Application.DoEvents()
                 End While
+                ResponseLength = 0
 
                 ' Success needs the exact byte count. A partial reply leaves its bytes in
                 ' Response, which TestMicComms uses to tell a failure from a timeout.
