@@ -427,15 +427,18 @@ Public Class Panasonic_MIC_400
         Dim TimeNow As Double
         Dim a As Integer
         Dim GotData As Boolean
+        If DataResponse = True Then
+            Exit Function
+        End If
         DataResponse = True
         ' Any partial reply already collected is discarded here, so after the wait Response holds
         ' only bytes that arrived after this line.
         Response = ""
         TimeNow = DateAndTime.Timer
         Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - TimeNow + 86400) Mod 86400) < (WaitmS / 1000)
-            ' DoEvents lets other UI handlers run. A command started from one of them also calls
-            ' WaitForResponse, which clears Response and resets DataResponse before this loop
-            ' ends.
+            ' DoEvents lets other UI handlers run. A command started from one of them that also
+            ' calls WaitForResponse gets False at once and leaves Response and DataResponse to
+            ' this wait.
             Application.DoEvents() 'wait for response
         Loop
         If Len(Response) >= NumberOfBytes Then

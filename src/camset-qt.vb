@@ -466,6 +466,9 @@ Public Class Panasonic_MIC_412
 
         Dim i As Integer
         Dim MIC_Timer As Double
+        If DataResponse = True Then
+            Exit Function
+        End If
         DataResponse = True
         ' Any partly framed message is discarded here. MessageType and ReceiveCount are left as
         ' they were.
@@ -474,7 +477,8 @@ Public Class Panasonic_MIC_412
         MIC_Timer = DateAndTime.Timer
         Do While Len(Response) < NumberOfBytes And ((DateAndTime.Timer - MIC_Timer + 86400) Mod 86400) < (WaitmS / 1000)
             ' DoEvents keeps the form responsive during the wait, so other buttons can be clicked
-            ' and can call back into this class before this call returns.
+            ' and can call back into this class before this call returns. A wait started from
+            ' there returns False at once.
             Application.DoEvents()
         Loop
 
