@@ -36,6 +36,10 @@ Public Class OtherProtocolTests
     Public Sub PelcoDPanAndWiperReachTheFarEndAsPelcoDFrames()
         OnProgram(Sub()
                       Prepare(Fv400, Pages.PTZ, "Pelco D")
+                      ' A protocol chosen anew: its first move carries no iris bit
+                      UseCamera(Fv400, "FV")
+                      UseCamera(Fv400, "Pelco D")
+                      ClearCameraLog()
                       Press(Forms.PTZControls.LeftButton)
                       ' Command 2 bit 2 pan left; pan speed 50% of 63 = 32
                       Assert.True(CameraLogged(PelcoD(0, 4, 32, 0)))
@@ -94,6 +98,39 @@ Public Class OtherProtocolTests
                           Assert.Equal("Aux number not valid", MessageBoxFrom(Sub() .AuxOnButton.PerformClick()))
                           .AuxValueText.Text = "1"
                       End With
+                  End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Pelco P: A0, the address less one, four command bytes, AF, then the XOR of all bytes
+    ''' before. An address box below 1 sends nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub PelcoPPanGoesToTheAddressInTheBoxAndNoneBelowOne()
+        OnProgram(Sub()
+                      For Each Model As String In New String() {Fv400, "412", Fv500}
+                          Prepare(Model, Pages.PTZ, "Pelco P")
+                          Forms.Camset.CurrentAddress.Text = "0"
+                          Press(Forms.PTZControls.LeftButton)
+                          Release(Forms.PTZControls.LeftButton)
+                          Assert.Equal(0, CameraLoggedCount("<- raw: A0FF"))
+
+                          Forms.Camset.CurrentAddress.Text = CStr(CameraAddress)
+                          Press(Forms.PTZControls.LeftButton)
+                          ' Command 2 bit 2 pan left
+                          Assert.True(CameraLogged("<- raw: A0" & (CameraAddress - 1).ToString("X2") & "0004"), Model)
+                          Release(Forms.PTZControls.LeftButton)
+                      Next
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub KalatelCustomCommandGoesOutAsTyped()
+        OnProgram(Sub()
+                      Prepare(Fv500, Pages.CustomCommand, "Kalatel")
+                      Forms.DirectCommand.DirectCommandtext.Text = "41 42"
+                      Forms.DirectCommand.SendDirectCommandButton.PerformClick()
+                      Assert.True(CameraLogged("<- raw: 4142"))
                   End Sub)
     End Sub
 

@@ -113,6 +113,15 @@ Public Class PrivacyCalibrationTests
                       End With
 
                       Assert.True(CameraLogged("<- 01126F030B420030"))
+
+                      ' A byte above FF is refused with a message, and nothing goes out
+                      ClearCameraLog()
+                      Forms.Privacy4Calibration.Privacy4ParameterCalibrationValueByte1Text.Text = "100"
+                      AnswerNextMessageBox("OK")
+                      Forms.Privacy4Calibration.Privacy4ParameterCalibrationButton.PerformClick()
+                      Assert.Equal("Invalid Command, data should be single bytes per input box represented in HEX", ShownMessage)
+                      Assert.False(CameraLogged("<- 01126F03"))
+                      Forms.Privacy4Calibration.Privacy4ParameterCalibrationValueByte1Text.Text = "00"
                   End Sub)
     End Sub
 

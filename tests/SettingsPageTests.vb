@@ -112,11 +112,13 @@ Public Class CameraModuleAndLowlightTests
     End Sub
 
     <Fact>
-    Public Sub ALensRecalibrationPeriodThatIsNotANumberIsRefused()
+    Public Sub ALensRecalibrationPeriodThatIsNotAByteIsRefused()
         OnProgram(Sub()
                       Prepare(Fv400, Pages.CameraModule)
                       Forms.SettingsCamera.LensRecalInactivityText.Text = "3"
                       Forms.SettingsCamera.LensRecalPeriodText.Text = "x"
+                      Assert.Equal("Recal Period not set or invalid", MessageBoxFrom(Sub() Forms.SettingsCamera.ApplyLensRecalButton.PerformClick()))
+                      Forms.SettingsCamera.LensRecalPeriodText.Text = "300"
                       Assert.Equal("Recal Period not set or invalid", MessageBoxFrom(Sub() Forms.SettingsCamera.ApplyLensRecalButton.PerformClick()))
                       Forms.SettingsCamera.LensRecalPeriodText.Text = "0"
                   End Sub)
@@ -278,7 +280,7 @@ Public Class CaptionsAndThermalTests
     Inherits SettingsPageTest
 
     <Fact>
-    Public Sub TheDefaultCaptionGoesOutInTheCamerasCharacterCodes()
+    Public Sub TheDefaultCaptionGoesOutInTheCamerasCharacterCodesAndAPresetAbove255IsRefused()
         OnProgram(Sub()
                       Prepare(Fv400, Pages.PTZ)
                       Forms.Camset.CaptionsToolStripMenuItem.PerformClick()
@@ -290,12 +292,15 @@ Public Class CaptionsAndThermalTests
                           Assert.True(CameraLogged("yFF000A00" & "00011E" & String.Concat(Enumerable.Repeat("1B", 18))))
                           .ToggleCaptionsButton.PerformClick()
                           Assert.True(CameraLogged("q20"))
+                          .PresetCaptionNoText.Text = "300"
+                          Assert.Equal("Invalid Preset Number", MessageBoxFrom(Sub() .SetPresetCapButton.PerformClick()))
+                          .PresetCaptionNoText.Text = "1"
                       End With
                   End Sub)
     End Sub
 
     <Fact>
-    Public Sub ThermalContrastIsSentByTheFv412AndAValueTooLargeIsRefused()
+    Public Sub ThermalContrastIsSentByTheFv412AndAValueOutOfRangeIsRefused()
         OnProgram(Sub()
                       Prepare(Fv400, Pages.Thermal)
                       Assert.False(Forms.SettingsThermal.ThermalContrastButton.Enabled)
@@ -309,6 +314,8 @@ Public Class CaptionsAndThermalTests
                           Assert.True(CameraLogged("+140064"))
                           .ThermalContrastText.Text = "300"
                           Assert.Equal("Contrast value too large", MessageBoxFrom(Sub() .ThermalContrastButton.PerformClick()))
+                          .ThermalContrastText.Text = "-5"
+                          Assert.Equal("Contrast value not valid", MessageBoxFrom(Sub() .ThermalContrastButton.PerformClick()))
                           .ThermalContrastText.Text = "128"
                       End With
                   End Sub)
