@@ -66,10 +66,12 @@ Public Class EEPROMTests
     End Sub
 
     <Fact>
-    Public Sub AFileFromAnotherSoftwareVersionIsNotUploaded()
+    Public Sub AFileFromAnotherSoftwareVersionOrWithAnAddressGapIsNotUploaded()
         Dim Old As String = Path.Combine(Folder, "old.epm")
+        Dim Gap As String = Path.Combine(Folder, "gap.epm")
 
         File.WriteAllLines(Old, {"OLDVERSION", "0000,03"})
+        File.WriteAllLines(Gap, {"VALIDFILE", "0000,03", "0002,04"})
         OnProgram(Sub()
                       UseCamera("500", "FV")
                       Forms.Camset.SwitchActiveForm(Pages.EEPROMCopier)
@@ -82,6 +84,15 @@ Public Class EEPROMTests
                       Assert.Equal("MIC Software versions are not compatible.  Upload cancelled.", ShownMessage)
                       Assert.True(CameraLogged("-> YSTANDIN1.0"))
                       Assert.Equal(0, CameraLoggedCount("6^02"))
+
+                      ChooseFile(Gap)
+                      ' A second box would mean that the upload went on
+                      AnswerNextMessageBox("OK")
+                      AnswerNextMessageBox("OK")
+                      Forms.EEPROMCopier.UploadEEPROMButton.PerformClick()
+                      Assert.Equal("File Contains Errors", ShownMessage)
+                      Assert.Equal(0, CameraLoggedCount("6^02"))
+                      Assert.Equal(0, CameraLoggedCount("6^03"))
                   End Sub)
     End Sub
 

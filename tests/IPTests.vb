@@ -260,8 +260,11 @@ Public Class IPTests
                       Try
                           ConnectToEncoder()
                           OpenVideo()
+                          ' An even width and height put a pixel at the exact centre
+                          Forms.Video.ClientSize = New Drawing.Size(372, 282)
                           Dim Picture As Windows.Forms.Control = Forms.Video.Controls.Find("IPVideo", True)(0)
                           Dim Middle As New Drawing.Point(Picture.Width \ 2, Picture.Height \ 2)
+                          Assert.Equal(New Drawing.Size(372, 282), Picture.Size)
 
                           ClearCameraLog()
                           RaiseMouse(Picture, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, Middle.X, Middle.Y, 120))

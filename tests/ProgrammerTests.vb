@@ -144,18 +144,25 @@ Public Class ProgrammerTests
     <Fact>
     Public Sub AMicFileSendsTheMotFileListedForTheChosenModelAndProtocol()
         Dim MicFile As String = Path.Combine(Folder, "camera.mic")
+        Dim NoMotFiles As String = Path.Combine(Folder, "empty.mic")
 
         MotFile("other.mot", "S00E00004F54484552204D4F44454CDE", Firmware(1), Firmware(3))
         MotFile("firmware.mot", Firmware)
         File.WriteAllText(MicFile, "<MICFile>" & _
             "<MICFileAttributes><MICFileType>1</MICFileType><MICFileDescription>Test</MICFileDescription><MICFileRelease>1</MICFileRelease></MICFileAttributes>" & _
             MotRow("other.mot", "500", "FV") & MotRow("firmware.mot", "300/400/440", "FV") & "</MICFile>")
+        File.WriteAllText(NoMotFiles, "<MICFile><MICFileAttributes><MICFileType>1</MICFileType></MICFileAttributes></MICFile>")
         OnProgram(Sub()
                       UseCamera("300/400/440", "FV")
                       Forms.Camset.SwitchActiveForm(Pages.ProgramMIC)
                       Page(Of RadioButton)("m_ctlUseMICFile").Checked = True
                       ChooseFile(MicFile)
                       Page(Of Button)("m_ctlOpenFileButton").PerformClick()
+                      ' A MIC file without MOT files is refused, and the one before stays chosen
+                      ChooseFile(NoMotFiles)
+                      AnswerNextMessageBox("OK")
+                      Page(Of Button)("m_ctlOpenFileButton").PerformClick()
+                      Assert.Equal("Invalid MIC file", ShownMessage)
                       Page(Of RadioButton)("m_ctlUseFixed").Checked = True
                       ClearCameraLog()
 
