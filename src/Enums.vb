@@ -38,10 +38,3 @@ Public Enum MotorTest
     PTZ = FormPotTestPTZ
     Settings = FormPotTestSettings
 End Enum
-
-''' <summary>
-''' Stop bit setting passed to Camset.SetupCommPort: two bit times is two stop bits.
-''' </summary>
-Public Enum CommunicationsBreakDuration
-    TwoWBitTimes = 2
-End Enum

@@ -1532,7 +1532,7 @@ Dim TiltSpeed As Integer
         ' end. An early exit added in between would leave it off.
         Camset.EnableListChanges = False
         ' The port runs at 4800 here, and the baud list below offers only 4800 to match.
-        Camset.SetupCommPort(4800, IO.Ports.Parity.None, 8, CommunicationsBreakDuration.TwoWBitTimes)
+        Camset.SetupCommPort(4800, IO.Ports.Parity.None, 8, IO.Ports.StopBits.Two)
 
         ' Modules
 
