@@ -68,12 +68,12 @@ Public Class Default_Multiple_MICs
     ''' </summary>
     Public Function UploadDefaultsToAddressRange(ByVal AddressRange As String) As String
         Dim UploadCount As Integer
-        Dim RangeTemp1 As String
+        Dim RangeItem As String
         Dim InvalidChar As Char
         Dim InvalidCount As Integer = 0
-        Dim InvalidAddress As String = Nothing
+        Dim SentAddresses As String = Nothing
         Dim Index As Integer
-        Dim Index2 As Integer
+        Dim Address As Integer
         Dim RangeMin As Integer
         Dim RangeMax As Integer
         Dim StartAddress As String
@@ -96,24 +96,24 @@ Public Class Default_Multiple_MICs
         Next
 
         If InvalidCount > 0 Then
-            InvalidAddress = "Invalid address range"
+            SentAddresses = "Invalid address range"
         ElseIf Len(AddressRange) > 1 Then
 
             While InStr(AddressRange, ",") > 0
-                RangeTemp1 = Mid(AddressRange, 1, InStr(AddressRange, ",") - 1)
-                If (InStr(RangeTemp1, "-") > 0) Then
-                    RangeMin = Val(Mid(RangeTemp1, 1, InStr(AddressRange, "-") - 1))
+                RangeItem = Mid(AddressRange, 1, InStr(AddressRange, ",") - 1)
+                If (InStr(RangeItem, "-") > 0) Then
+                    RangeMin = Val(Mid(RangeItem, 1, InStr(AddressRange, "-") - 1))
                     RangeMax = Val(Mid(AddressRange, InStr(AddressRange, "-") + 1, Len(AddressRange)))
                     ' Both ends are inclusive. If RangeMin is above RangeMax the loop runs zero
                     ' times.
-                    For Index2 = RangeMin To RangeMax
+                    For Address = RangeMin To RangeMax
                         ' Addresses above 254 are skipped without being listed.
-                        If (((IsNumeric(Index2)) AndAlso (Val(Index2) <= 254))) Then
-                            Camset.CurrentAddress.Text = Val(Index2)
+                        If (((IsNumeric(Address)) AndAlso (Val(Address) <= 254))) Then
+                            Camset.CurrentAddress.Text = Val(Address)
                             If Not AddressRangeRadioButton.Checked Then
-                                UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " & Format(Index2, "") & " on device " & IP.CurrentIPSettings.IPString
+                                UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " & Format(Address, "") & " on device " & IP.CurrentIPSettings.IPString
                             Else
-                                UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " + Format(Index2, "") + " using " + Camset.CommPortList.SelectedItem
+                                UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " + Format(Address, "") + " using " + Camset.CommPortList.SelectedItem
                             End If
                             ' DoEvents lets the status label repaint and lets a Stop click run
                             ' during the loop. Without it CancelUpload could not change until the
@@ -123,9 +123,9 @@ Public Class Default_Multiple_MICs
                             ' After every 10 listed addresses, the 11th starts a new line indented
                             ' by two tabs.
                             If ((UploadCount Mod 10) = 0) And (UploadCount <> 0) Then
-                                InvalidAddress = InvalidAddress & vbCrLf & vbTab & vbTab & Format(Index2, "") & ", "
+                                SentAddresses = SentAddresses & vbCrLf & vbTab & vbTab & Format(Address, "") & ", "
                             Else
-                                InvalidAddress = InvalidAddress & Format(Index2, "") & ", "
+                                SentAddresses = SentAddresses & Format(Address, "") & ", "
                             End If
                             ' An address is listed and counted before its settings are sent.
                             UploadCount = UploadCount + 1
@@ -133,50 +133,50 @@ Public Class Default_Multiple_MICs
                             ' Cancel is checked after each send, so the current address always
                             ' completes. The jump still trims the list and restores the address.
                             If CancelUpload = True Then
-                                GoTo NextButIhadToGoTo
+                                GoTo AddressListDone
                             End If
                         End If
                     Next
-                ElseIf ((IsNumeric(RangeTemp1)) AndAlso (Val(RangeTemp1) <= 254)) Then
-                    Camset.CurrentAddress.Text = Val(RangeTemp1)
+                ElseIf ((IsNumeric(RangeItem)) AndAlso (Val(RangeItem) <= 254)) Then
+                    Camset.CurrentAddress.Text = Val(RangeItem)
 
                     If ((UploadCount Mod 10) = 0) And (UploadCount <> 0) Then
-                        InvalidAddress = InvalidAddress & vbCrLf & vbTab & vbTab & Format(Val(RangeTemp1), "") & ", "
+                        SentAddresses = SentAddresses & vbCrLf & vbTab & vbTab & Format(Val(RangeItem), "") & ", "
                     Else
-                        InvalidAddress = InvalidAddress & Format(Val(RangeTemp1), "") & ", "
+                        SentAddresses = SentAddresses & Format(Val(RangeItem), "") & ", "
                     End If
                     UploadCount = UploadCount + 1
                     If Not AddressRangeRadioButton.Checked Then
-                        UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " & Format(Val(RangeTemp1), "") & " on device " & IP.CurrentIPSettings.IPString
+                        UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " & Format(Val(RangeItem), "") & " on device " & IP.CurrentIPSettings.IPString
                     Else
-                        UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " + Format(Val(RangeTemp1), "") + " using " + Camset.CommPortList.SelectedItem
+                        UploadDefaultsStatusLabel.Text = "Sending defaults to MIC address " + Format(Val(RangeItem), "") + " using " + Camset.CommPortList.SelectedItem
                     End If
                     Application.DoEvents()
 
                     DefaultLoader.SetSettingsToMIC()
                     If CancelUpload = True Then
-                        GoTo NextButIhadToGoTo
+                        GoTo AddressListDone
                     End If
                 End If
 
                 AddressRange = Mid(AddressRange, InStr(AddressRange, ",") + 1, Len(AddressRange))
 
             End While
-NextButIhadToGoTo:
+AddressListDone:
             ' Drops the trailing ", " so "1, 2, " becomes "1, 2".
-            If Len(InvalidAddress) >= 2 Then
-                InvalidAddress = Mid(InvalidAddress, 1, Len(InvalidAddress) - 2)
+            If Len(SentAddresses) >= 2 Then
+                SentAddresses = Mid(SentAddresses, 1, Len(SentAddresses) - 2)
             End If
         End If
 
         ' Each send changed CurrentAddress, so the address shown before the upload is put back.
         Camset.CurrentAddress.Text = StartAddress
 
-        If Len(InvalidAddress) = 0 Then
-            InvalidAddress = "No addresses supplied"
+        If Len(SentAddresses) = 0 Then
+            SentAddresses = "No addresses supplied"
         End If
 
-        Return InvalidAddress
+        Return SentAddresses
     End Function
 
     Private Sub UploadDefaultsApplyButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UploadDefaultsApplyButton.Click
@@ -186,7 +186,7 @@ NextButIhadToGoTo:
         Dim SelectedItems As Integer
         Dim loopcount As Integer
         Dim OldLinkIsIP As Boolean
-        Dim InvalidAddress As String = Nothing
+        Dim UploadReport As String = Nothing
         Dim SuccessfullyClosedOldIP As Boolean = True
 
         CancelUpload = False
@@ -196,9 +196,9 @@ NextButIhadToGoTo:
         UploadDefaultsStatusLabel.Text = "Upload process started"
 
         If AddressRangeRadioButton.Checked = True Then
-            InvalidAddress = UploadDefaultsToAddressRange(AddressRangeTextBox.Text)
-            InvalidAddress = Camset.CommPortList.SelectedItem + vbTab + vbTab + InvalidAddress
-            Default_Loader_Address_List.AddressListRichTextBox.Text = InvalidAddress
+            UploadReport = UploadDefaultsToAddressRange(AddressRangeTextBox.Text)
+            UploadReport = Camset.CommPortList.SelectedItem + vbTab + vbTab + UploadReport
+            Default_Loader_Address_List.AddressListRichTextBox.Text = UploadReport
             Default_Loader_Address_List.ShowDialog()
         Else
             SelectedItems = Nothing
@@ -235,11 +235,11 @@ NextButIhadToGoTo:
                         ' A Stop pressed during one device's range ends that range. It is seen
                         ' here before the next device is opened.
                         If (CancelUpload) Then
-                            GoTo GoToNextButIhadToGoTo
+                            GoTo RestoreOldLink
                         End If
                         If IPDeviceGridView.Rows(loopcount).Cells(0).Value = True Then
                             If Not (IP.CreateIPCommsLink(IPDeviceGridView.Rows(loopcount).Cells(1).Value.ToString())) Then
-                                InvalidAddress = InvalidAddress + IPDeviceGridView.Rows(loopcount).Cells(1).Value.ToString() & " : " & vbTab & "Device did not open" & vbCrLf & vbCrLf
+                                UploadReport = UploadReport + IPDeviceGridView.Rows(loopcount).Cells(1).Value.ToString() & " : " & vbTab & "Device did not open" & vbCrLf & vbCrLf
                             Else
                                 Camset.CommsConnection = 3
                                 Camset.StopComms = False
@@ -249,15 +249,15 @@ NextButIhadToGoTo:
                                 UploadResult = UploadDefaultsToAddressRange(IPDeviceGridView.Rows(loopcount).Cells(3).Value.ToString())
                                 ' Each device's result is listed under its IP string, with a blank
                                 ' line between devices.
-                                InvalidAddress = InvalidAddress & IP.CurrentIPSettings.IPString & " : " & vbTab & UploadResult & vbCrLf & vbCrLf
+                                UploadReport = UploadReport & IP.CurrentIPSettings.IPString & " : " & vbTab & UploadResult & vbCrLf & vbCrLf
                                 If Not IP.CloseIPConnection() Then
-                                    InvalidAddress = InvalidAddress + IPDeviceGridView.Rows(loopcount).Cells(1).Value.ToString() & " : " & vbTab & "Device did not close" & vbCrLf & vbCrLf
+                                    UploadReport = UploadReport + IPDeviceGridView.Rows(loopcount).Cells(1).Value.ToString() & " : " & vbTab & "Device did not close" & vbCrLf & vbCrLf
                                 End If
                             End If
                         End If
                     Next
 ' Reached after the last device or after Stop. The previous link is restored either way.
-GoToNextButIhadToGoTo:
+RestoreOldLink:
                     MultipleIPRefreshListButton.Enabled = True
                     If OldLinkIsIP = True Then
                         ' If re-opening fails, only a message is shown, and the state is still set
@@ -277,7 +277,7 @@ GoToNextButIhadToGoTo:
 
                 ' The report is shown modally and this form then closes.
                 UploadDefaultsStatusLabel.Text = "Upload complete"
-                Default_Loader_Address_List.AddressListRichTextBox.Text = InvalidAddress
+                Default_Loader_Address_List.AddressListRichTextBox.Text = UploadReport
                 Me.Enabled = False
                 Default_Loader_Address_List.ShowDialog()
                 Me.Enabled = True
