@@ -205,13 +205,13 @@ PortError:
                     ' 0 is Protocol, 1 Programmer, 2 BootSetup, 3 menu explorer. Any other value
                     ' drops the byte.
                     Select Case IncomingDataFor
-                        Case 0
+                        Case ProtocolClassReceive
                             Protocol.ReceiveData(data)
-                        Case 1
+                        Case ProgrammerReceive
                             Programmer.ReceiveData(data)
-                        Case 2
+                        Case BootSetupReceive
                             BootSetup.ReceiveData(data)
-                        Case 3
+                        Case SetupMenuReceive
                             Setup_Menu_Explorer.ReceiveData(data)
                     End Select
                 Next
@@ -220,13 +220,13 @@ PortError:
 
         If DiscardData = True Then
             Select Case IncomingDataFor
-                Case 0
+                Case ProtocolClassReceive
                     Protocol.ReceiveData(data)
-                Case 1
+                Case ProgrammerReceive
                     Programmer.ReceiveData(data)
-                Case 2
+                Case BootSetupReceive
                     BootSetup.ReceiveData(data)
-                Case 3
+                Case SetupMenuReceive
                     Setup_Menu_Explorer.ReceiveData(data)
             End Select
         End If

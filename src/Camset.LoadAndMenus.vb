@@ -197,7 +197,7 @@ Partial Public Class Camset
         ' stored value, including one out of range.
         If My.Settings.CommsMode = FourWire Then
             CamsetSettings.FourWire.Checked = True
-        ElseIf My.Settings.CommsMode = 1 Then
+        ElseIf My.Settings.CommsMode = HalfDuplex Then
             CamsetSettings.HalfDuplex.Checked = True
         Else
             CamsetSettings.TwoWire.Checked = True
@@ -313,11 +313,11 @@ Partial Public Class Camset
         ' While the dialog is open, IncomingDataFor is 3 and the port runs at 9600 baud, odd
         ' parity, 8 data bits and 1 stop bit.
         Me.Enabled = False
-        IncomingDataFor = 3
+        IncomingDataFor = SetupMenuReceive
         SetupCommPort(9600, IO.Ports.Parity.Odd, 8, 1)
         Setup_Menu_Explorer.ShowDialog()
         Me.Enabled = True
-        IncomingDataFor = 0
+        IncomingDataFor = ProtocolClassReceive
         ' This runs after the dialog has closed and IncomingDataFor is back to 0.
         Protocol.SetupForm()
 

@@ -16,71 +16,71 @@ Partial Public Class Camset
     Public Sub SwitchActiveForm(ByVal NewForm As Integer)
 
         Select Case CurrentForm
-            Case 1
+            Case FormAboutContact
                 CamsetActivePanel.Controls.Remove(AboutContact)
-            Case 2
+            Case FormAuxQuickStart
                 CamsetActivePanel.Controls.Remove(AuxQuickStart)
-            Case 3
+            Case FormBrushedMotorParams
                 CamsetActivePanel.Controls.Remove(BrushedMotorParams)
-            Case 4
+            Case FormCamsetSettings
                 CamsetActivePanel.Controls.Remove(CamsetSettings)
-            Case 5
+            Case FormCommsTesting
                 CamsetActivePanel.Controls.Remove(CommsTesting)
-            Case 6
+            Case FormDataMonitor
                 CamsetActivePanel.Controls.Remove(DataMonitor)
-            Case 7
+            Case FormDefaultLoader
                 CamsetActivePanel.Controls.Remove(DefaultLoader)
-            Case 8
+            Case FormDirectCommand
                 CamsetActivePanel.Controls.Remove(DirectCommand)
-            Case 9
+            Case FormEEPROMLoader
                 CamsetActivePanel.Controls.Remove(EEPROMCopier)
-            Case 10
+            Case FormMICProgrammer
                 CamsetActivePanel.Controls.Remove(MICProgrammer)
-            Case 11
+            Case FormPotTestMain
                 ' Leaving the motor test page turns pot test mode off, so the arrow keys go back
                 ' to moving the camera.
                 RunPotTest = False
                 CamsetActivePanel.Controls.Remove(MotorTestMain)
-            Case 14
+            Case FormPresetsTours
                 CamsetActivePanel.Controls.Remove(PresetsTours)
-            Case 15
+            Case FormPrivacy3Calibration
                 CamsetActivePanel.Controls.Remove(Privacy3Calibration)
-            Case 16
+            Case FormPrivacy4Calibration
                 CamsetActivePanel.Controls.Remove(Privacy4Calibration)
-            Case 19
+            Case FormReMapPelcoAux
                 CamsetActivePanel.Controls.Remove(ReMapPelcoAux)
-            Case 20
+            Case FormRotationAnalyser
                 CamsetActivePanel.Controls.Remove(RotationAnalyser)
-            Case 21
+            Case FormSettingsAlarm
                 CamsetActivePanel.Controls.Remove(SettingsAlarm)
-            Case 22
+            Case FormSettingsCamera
                 CamsetActivePanel.Controls.Remove(SettingsCamera)
-            Case 23
+            Case FormSettingsCaptions
                 CamsetActivePanel.Controls.Remove(SettingsCaptions)
-            Case 24
+            Case FormSettingsControl
                 CamsetActivePanel.Controls.Remove(SettingsControl)
-            Case 25
+            Case FormSettingsIRLowlight
                 CamsetActivePanel.Controls.Remove(SettingsIRLowlight)
-            Case 26
+            Case FormSettingsPrivacy
                 CamsetActivePanel.Controls.Remove(SettingsPrivacy)
-            Case 27
+            Case FormSettingsSerialNumber
                 CamsetActivePanel.Controls.Remove(SettingsSerialNumber)
-            Case 28
+            Case FormSettingsSonySet
                 CamsetActivePanel.Controls.Remove(SettingsSonySet)
-            Case 29
+            Case FormSettingsThermal
                 CamsetActivePanel.Controls.Remove(SettingsThermal)
-            Case 30
+            Case FormSetupMenuExplorer
                 CamsetActivePanel.Controls.Remove(Setup_Menu_Explorer)
-            Case 31
+            Case FormTemperatureTimers
                 CamsetActivePanel.Controls.Remove(TemperatureTimers)
         End Select
 
         Select Case NewForm
-            Case 1
+            Case FormAboutContact
                 AboutContact.TopLevel = False
                 CamsetActivePanel.Controls.Add(AboutContact)
                 AboutContact.Show()
-            Case 2
+            Case FormAuxQuickStart
                 AuxQuickStart.TopLevel = False
                 CamsetActivePanel.Controls.Add(AuxQuickStart)
                 AuxQuickStart.Show()
@@ -91,50 +91,50 @@ Partial Public Class Camset
                 AuxQuickStart.PTZPanel.Controls.Add(PTZControls)
                 PTZControls.Show()
                 AuxQuickStart.DesignQuickStartControls(1)
-            Case 3
+            Case FormBrushedMotorParams
                 BrushedMotorParams.TopLevel = False
                 CamsetActivePanel.Controls.Add(BrushedMotorParams)
                 BrushedMotorParams.Show()
-            Case 4
+            Case FormCamsetSettings
                 CamsetSettings.TopLevel = False
                 CamsetActivePanel.Controls.Add(CamsetSettings)
                 CamsetSettings.Show()
-            Case 5
+            Case FormCommsTesting
                 CommsTesting.TopLevel = False
                 CamsetActivePanel.Controls.Add(CommsTesting)
                 CommsTesting.Show()
-            Case 6
+            Case FormDataMonitor
                 DataMonitor.TopLevel = False
                 CamsetActivePanel.Controls.Add(DataMonitor)
                 DataMonitor.Show()
-            Case 7
+            Case FormDefaultLoader
                 DefaultLoader.TopLevel = False
                 CamsetActivePanel.Controls.Add(DefaultLoader)
                 DefaultLoader.Show()
-            Case 8
+            Case FormDirectCommand
                 DirectCommand.TopLevel = False
                 CamsetActivePanel.Controls.Add(DirectCommand)
                 DirectCommand.Show()
-            Case 9
+            Case FormEEPROMLoader
                 EEPROMCopier.TopLevel = False
                 CamsetActivePanel.Controls.Add(EEPROMCopier)
                 EEPROMCopier.Show()
-            Case 10
+            Case FormMICProgrammer
                 MICProgrammer.TopLevel = False
                 CamsetActivePanel.Controls.Add(MICProgrammer)
                 MICProgrammer.Show()
-            Case 11
+            Case FormPotTestMain
                 MotorTestMain.TopLevel = False
                 CamsetActivePanel.Controls.Add(MotorTestMain)
                 MotorTestMain.Show()
-            Case 14
+            Case FormPresetsTours
                 PresetsTours.TopLevel = False
                 CamsetActivePanel.Controls.Add(PresetsTours)
                 PresetsTours.Show()
                 PTZControls.TopLevel = False
                 PresetsTours.PTZPanel.Controls.Add(PTZControls)
                 PTZControls.Show()
-            Case 15
+            Case FormPrivacy3Calibration
                 Privacy3Calibration.TopLevel = False
                 CamsetActivePanel.Controls.Add(Privacy3Calibration)
                 Privacy3Calibration.Show()
@@ -146,7 +146,7 @@ Partial Public Class Camset
                 PrivacyDirectCommands.TopLevel = False
                 Privacy3Calibration.DirectCommandPanel.Controls.Add(PrivacyDirectCommands)
                 PrivacyDirectCommands.Show()
-            Case 16
+            Case FormPrivacy4Calibration
                 Privacy4Calibration.TopLevel = False
                 CamsetActivePanel.Controls.Add(Privacy4Calibration)
                 Privacy4Calibration.Show()
@@ -156,64 +156,64 @@ Partial Public Class Camset
                 PrivacyDirectCommands.TopLevel = False
                 Privacy4Calibration.DirectCommandPanel.Controls.Add(PrivacyDirectCommands)
                 PrivacyDirectCommands.Show()
-            Case 19
+            Case FormReMapPelcoAux
                 ReMapPelcoAux.TopLevel = False
                 CamsetActivePanel.Controls.Add(ReMapPelcoAux)
                 ReMapPelcoAux.Show()
-            Case 20
+            Case FormRotationAnalyser
                 RotationAnalyser.TopLevel = False
                 CamsetActivePanel.Controls.Add(RotationAnalyser)
                 RotationAnalyser.Show()
-            Case 21
+            Case FormSettingsAlarm
                 SettingsAlarm.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsAlarm)
                 SettingsAlarm.Show()
                 PTZControls.TopLevel = False
                 SettingsAlarm.PTZPanel.Controls.Add(PTZControls)
                 PTZControls.Show()
-            Case 22
+            Case FormSettingsCamera
                 SettingsCamera.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsCamera)
                 SettingsCamera.Show()
-            Case 23
+            Case FormSettingsCaptions
                 SettingsCaptions.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsCaptions)
                 SettingsCaptions.Show()
-            Case 24
+            Case FormSettingsControl
                 SettingsControl.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsControl)
                 SettingsControl.Show()
                 PTZControls.TopLevel = False
                 SettingsControl.PTZPanel.Controls.Add(PTZControls)
                 PTZControls.Show()
-            Case 25
+            Case FormSettingsIRLowlight
                 SettingsIRLowlight.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsIRLowlight)
                 SettingsIRLowlight.Show()
-            Case 26
+            Case FormSettingsPrivacy
                 SettingsPrivacy.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsPrivacy)
                 SettingsPrivacy.Show()
                 PTZControls.TopLevel = False
                 SettingsPrivacy.PTZPanel.Controls.Add(PTZControls)
                 PTZControls.Show()
-            Case 27
+            Case FormSettingsSerialNumber
                 SettingsSerialNumber.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsSerialNumber)
                 SettingsSerialNumber.Show()
-            Case 28
+            Case FormSettingsSonySet
                 SettingsSonySet.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsSonySet)
                 SettingsSonySet.Show()
-            Case 29
+            Case FormSettingsThermal
                 SettingsThermal.TopLevel = False
                 CamsetActivePanel.Controls.Add(SettingsThermal)
                 SettingsThermal.Show()
-            Case 30
+            Case FormSetupMenuExplorer
                 Setup_Menu_Explorer.TopLevel = False
                 CamsetActivePanel.Controls.Add(Setup_Menu_Explorer)
                 Setup_Menu_Explorer.Show()
-            Case 31
+            Case FormTemperatureTimers
                 TemperatureTimers.TopLevel = False
                 CamsetActivePanel.Controls.Add(TemperatureTimers)
                 TemperatureTimers.Show()
@@ -439,7 +439,7 @@ Partial Public Class Camset
                 My.Settings.CommsMode = HalfDuplex
             Else
                 ' 2 is stored when neither four-wire nor half duplex is checked.
-                My.Settings.CommsMode = 2
+                My.Settings.CommsMode = TwoWire
             End If
             My.Settings.RTSEnabled = CamsetSettings.RTSCheck.Checked
             My.Settings.VideoOnTop = CamsetSettings.VideoAlwaysOnTopCheckBox.Checked

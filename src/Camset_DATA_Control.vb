@@ -73,7 +73,7 @@ Partial Public Class Camset
 
     Private BootSetupMode As Boolean
 
-    Public CurrentForm As Integer = 2
+    Public CurrentForm As Integer = FormAuxQuickStart
 
     'Used for Preference Selection for Menu Arrangement
 

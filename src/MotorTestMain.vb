@@ -453,23 +453,23 @@ Public Class MotorTestMain
 
     Private Sub PotTestSubControlButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MotorTestSubControlButton.Click
 
-        ' Only 12 and 13 are handled; any other value leaves the panel and the button text
-        ' unchanged.
-        If PotTestSubControl = 12 Then
+        ' Only MotorTest.PTZ and MotorTest.Settings are handled; any other value leaves the panel
+        ' and the button text unchanged.
+        If PotTestSubControl = MotorTest.PTZ Then
             ControlsPanel.Controls.Remove(MotorTestPTZ)
             ' A form must have TopLevel set to False before it can be added to another control's
             ' collection.
             MotorTestSettings.TopLevel = False
             ControlsPanel.Controls.Add(MotorTestSettings)
             MotorTestSettings.Show()
-            PotTestSubControl = 13
+            PotTestSubControl = MotorTest.Settings
             MotorTestSubControlButton.Text = "PTZ Controls"
-        ElseIf PotTestSubControl = 13 Then
+        ElseIf PotTestSubControl = MotorTest.Settings Then
             ControlsPanel.Controls.Remove(MotorTestSettings)
             MotorTestPTZ.TopLevel = False
             ControlsPanel.Controls.Add(MotorTestPTZ)
             MotorTestPTZ.Show()
-            PotTestSubControl = 12
+            PotTestSubControl = MotorTest.PTZ
             MotorTestSubControlButton.Text = "Plot Settings"
         End If
 
