@@ -193,7 +193,7 @@ Public MustInherit Class CameraControlTest
 End Class
 
 ''' <summary>
-''' Job 5: keyboard control of the camera (the keys the pages pass to Camset.DecodeKeyDownEvent and
+''' Keyboard control of the camera (the keys the pages pass to Camset.DecodeKeyDownEvent and
 ''' DecodeKeyUpEvent), FV protocol on the serial port.
 ''' </summary>
 Public Class KeyboardTests
@@ -400,7 +400,7 @@ Public Class KeyboardTests
 End Class
 
 ''' <summary>
-''' Job 6: the PTZ and auxiliaries page (the start page) and Settings > Quick Start.
+''' The PTZ and auxiliaries page (the start page) and Settings > Quick Start.
 ''' </summary>
 Public Class PtzPageTests
     Inherits CameraControlTest
@@ -540,7 +540,7 @@ Public Class PtzPageTests
 End Class
 
 ''' <summary>
-''' Job 10: the Presets and Tours page.
+''' The Presets and Tours page.
 ''' </summary>
 Public Class PresetsToursTests
     Inherits CameraControlTest

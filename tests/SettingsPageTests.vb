@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Universal_Camset
 
 ''' <summary>
-''' Job 11: the settings pages, FV protocol on the serial port. What a page sets reaches the
+''' The settings pages, FV protocol on the serial port. What a page sets reaches the
 ''' camera's status; the FV 500, whose Get MIC Settings button is on (Default Loader page), reads
 ''' it back onto the pages.
 ''' </summary>
