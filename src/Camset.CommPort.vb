@@ -7,7 +7,7 @@ Partial Public Class Camset
     Public CommsConnection As Byte
     Public Const TwoWire As Integer = 2
 
-    Private Sub CommPort_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommPortList.SelectedIndexChanged
+    Private Sub CommPortList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommPortList.SelectedIndexChanged
         Dim DeviceCount As Object
         Dim Device As D2XX_Unit_NET.FT_DEVICE_LIST
 
@@ -162,7 +162,7 @@ PortError:
     ''' This event runs off the UI thread. Invoke moves each read to the UI thread, once per byte
     ''' waiting now, and each GotData call reads one COM byte.
     ''' </summary>
-    Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort.DataReceived
+    Private Sub SerialPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort.DataReceived
         Dim Count As Integer
 
         For Count = 1 To SerialPort.BytesToRead

@@ -401,7 +401,7 @@ Partial Public Class Camset
     ''' The Handles clause binds this to GeneralControlToolStripMenuItem, whatever the method name
     ''' says.
     ''' </summary>
-    Private Sub MICSetupsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralControlToolStripMenuItem.Click
+    Private Sub GeneralControlToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralControlToolStripMenuItem.Click
 
         SwitchActiveForm(Pages.GeneralControl)
 
@@ -416,7 +416,7 @@ Partial Public Class Camset
     ''' <summary>
     ''' The Handles clause binds this to IRLowlightSettingsToolStripMenuItem.
     ''' </summary>
-    Private Sub GeneralSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IRLowlightSettingsToolStripMenuItem.Click
+    Private Sub IRLowlightSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IRLowlightSettingsToolStripMenuItem.Click
 
         SwitchActiveForm(Pages.IRLowlight)
 
@@ -456,7 +456,7 @@ Partial Public Class Camset
     ''' <summary>
     ''' The Handles clause binds this to SerialNumberToolStripMenuItem.
     ''' </summary>
-    Private Sub UnitSerialNumberToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SerialNumberToolStripMenuItem.Click
+    Private Sub SerialNumberToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SerialNumberToolStripMenuItem.Click
 
         SwitchActiveForm(Pages.UnitSerialNumber)
 
@@ -509,7 +509,7 @@ Partial Public Class Camset
     ''' The Handles clause binds this to MICStatisticsToolStripMenuItem, and it opens the
     ''' Temperature page.
     ''' </summary>
-    Private Sub TemperatureHumidityTimersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MICStatisticsToolStripMenuItem.Click
+    Private Sub MICStatisticsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MICStatisticsToolStripMenuItem.Click
 
         SwitchActiveForm(Pages.Temperature)
 

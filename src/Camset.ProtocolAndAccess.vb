@@ -187,7 +187,7 @@ Partial Public Class Camset
     ''' </summary>
     Private Sub UsbReadTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsbReadTimer.Tick
         ' On Linux the serial port is polled here too, as Mono raises no DataReceived event.
-        If CommsConnection = 1 Then SerialPort1_DataReceived(SerialPort, Nothing) : Exit Sub
+        If CommsConnection = 1 Then SerialPort_DataReceived(SerialPort, Nothing) : Exit Sub
         ' Read that lastair on the USB port
         FT_Status = FT_GetQueueStatus(FT_Handle, FT_RxQ_Bytes)
         If FT_RxQ_Bytes > 0 Then

@@ -2,7 +2,7 @@ Public Class MotorTestMain
 
     Public PotTestSubControl As Integer
 
-    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PotTestTimer.Tick
+    Private Sub PotTestTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PotTestTimer.Tick
 
         PotTestTimer.Enabled = False
         ' The timer turns itself off before looping, because DoEvents would otherwise let further

@@ -880,7 +880,7 @@ StopTest:
             If Duration1min.Checked = True Then Duration = 60
             If Duration2min.Checked = True Then Duration = 120
 
-            ' On False this exits without reaching Error_Hander. When stopped from the Stop
+            ' On False this exits without reaching TestComplete. When stopped from the Stop
             ' button, its handler has already re-enabled the controls.
             If CaptureData(TestInfo.Direction, Duration, SpeedTrackBar.Value) = False Then
                 'If we are here it means the test has been stopped either manually by the operator clicking the 
@@ -956,7 +956,7 @@ StopTest:
             Camset.SaveDialog.FileName = ""
             Camset.SaveDialog.InitialDirectory = Application.StartupPath & "\Test Reports\"
             ' The file name is chosen before the runs so the report can be saved without asking
-            ' again. Cancelling skips every run and falls through to Error_Hander, which
+            ' again. Cancelling skips every run and falls through to TestComplete, which
             ' re-enables the controls.
             If Camset.SaveDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                 'We need to do two left/right tests with a pause in between for data analysis
@@ -1073,7 +1073,7 @@ StopTest:
 
 ' Reached by normal fall-through as well as from PrintError, so the status text and controls are
 ' restored either way.
-Error_Hander:
+TestComplete:
         MICTesterStatusBarLabel.Text = "Test Complete"
         SetupControls(True)
         Exit Sub
@@ -1083,7 +1083,7 @@ PrintError:
                 "    - Microsoft Word is installed" & vbCrLf & _
                 "    - The default printer is switched on" & vbCrLf & _
                 "    - The file location and name is valid", MsgBoxStyle.OkOnly, "Error")
-        GoTo Error_Hander
+        GoTo TestComplete
 
     End Sub
 
