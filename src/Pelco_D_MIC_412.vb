@@ -913,67 +913,67 @@ Module Pelco_D_MIC_412_Module
         ''' are whole days, high byte first; characters 7, 8 and 9 are hours, minutes and seconds.
         ''' </summary>
         Public Sub GetTimers() Implements Control.GetTimers
-            Dim Result, Result2 As Integer
-            Dim Control As Byte
+            Dim Days, Hours As Integer
+            Dim TimerNumber As Byte
 
-            Control = 7
+            TimerNumber = 7
             Do
-                Data = vbNullChar & "y" & Chr(Control) & vbNullChar
+                Data = vbNullChar & "y" & Chr(TimerNumber) & vbNullChar
                 If Send(Data, 10) Then
-                    Result = Asc(Mid(Response, 5, 1)) * 256 + Asc(Mid(Response, 6, 1))
-                    Result2 = Asc(Mid(Response, 7, 1))
-                    Dim B3 As Integer = Asc(Mid(Response, 8, 1))
-                    Dim B4 As Integer = Asc(Mid(Response, 9, 1))
-                    Select Case Control
+                    Days = Asc(Mid(Response, 5, 1)) * 256 + Asc(Mid(Response, 6, 1))
+                    Hours = Asc(Mid(Response, 7, 1))
+                    Dim Minutes As Integer = Asc(Mid(Response, 8, 1))
+                    Dim Seconds As Integer = Asc(Mid(Response, 9, 1))
+                    Select Case TimerNumber
                         Case 7
                             ' Days are split into weeks and days, so 100 days shows as 14 and 02.
                             ' The "0#" pattern pads single digits to two.
-                            TemperatureTimers.SinceBuiltW.Text = Format(Result \ 7, "0#")
-                            TemperatureTimers.SinceBuiltD.Text = Format(Result Mod 7, "0#")
-                            TemperatureTimers.SinceBuiltH.Text = Format(Result2, "0#")
-                            TemperatureTimers.SinceBuiltM.Text = Format(B3, "0#")
-                            TemperatureTimers.SinceBuiltS.Text = Format((B4), "0#")
+                            TemperatureTimers.SinceBuiltW.Text = Format(Days \ 7, "0#")
+                            TemperatureTimers.SinceBuiltD.Text = Format(Days Mod 7, "0#")
+                            TemperatureTimers.SinceBuiltH.Text = Format(Hours, "0#")
+                            TemperatureTimers.SinceBuiltM.Text = Format(Minutes, "0#")
+                            TemperatureTimers.SinceBuiltS.Text = Format((Seconds), "0#")
                         Case 8
-                            TemperatureTimers.OnTourW.Text = Format(Result \ 7, "0#")
-                            TemperatureTimers.OnTourD.Text = Format(Result Mod 7, "0#")
-                            TemperatureTimers.OnTourH.Text = Format(Result2, "0#")
-                            TemperatureTimers.OnTourM.Text = Format(B3, "0#")
-                            TemperatureTimers.OnTourS.Text = Format((B4), "0#")
+                            TemperatureTimers.OnTourW.Text = Format(Days \ 7, "0#")
+                            TemperatureTimers.OnTourD.Text = Format(Days Mod 7, "0#")
+                            TemperatureTimers.OnTourH.Text = Format(Hours, "0#")
+                            TemperatureTimers.OnTourM.Text = Format(Minutes, "0#")
+                            TemperatureTimers.OnTourS.Text = Format((Seconds), "0#")
                         Case 9
-                            TemperatureTimers.PanningW.Text = Format(Result \ 7, "0#")
-                            TemperatureTimers.PanningD.Text = Format(Result Mod 7, "0#")
-                            TemperatureTimers.PanningH.Text = Format(Result2, "0#")
-                            TemperatureTimers.PanningM.Text = Format((B3), "0#")
-                            TemperatureTimers.PanningS.Text = Format((B4), "0#")
+                            TemperatureTimers.PanningW.Text = Format(Days \ 7, "0#")
+                            TemperatureTimers.PanningD.Text = Format(Days Mod 7, "0#")
+                            TemperatureTimers.PanningH.Text = Format(Hours, "0#")
+                            TemperatureTimers.PanningM.Text = Format((Minutes), "0#")
+                            TemperatureTimers.PanningS.Text = Format((Seconds), "0#")
                         Case 10
-                            TemperatureTimers.TiltingW.Text = Format(Result \ 7, "0#")
-                            TemperatureTimers.TiltingD.Text = Format(Result Mod 7, "0#")
-                            TemperatureTimers.TiltingH.Text = Format(Result2, "0#")
-                            TemperatureTimers.TiltingM.Text = Format(B3, "0#")
-                            TemperatureTimers.TiltingS.Text = Format((B4), "0#")
+                            TemperatureTimers.TiltingW.Text = Format(Days \ 7, "0#")
+                            TemperatureTimers.TiltingD.Text = Format(Days Mod 7, "0#")
+                            TemperatureTimers.TiltingH.Text = Format(Hours, "0#")
+                            TemperatureTimers.TiltingM.Text = Format(Minutes, "0#")
+                            TemperatureTimers.TiltingS.Text = Format((Seconds), "0#")
                         Case 11
-                            TemperatureTimers.StationaryW.Text = Format(Result \ 7, "0#")
-                            TemperatureTimers.StationaryD.Text = Format(Result Mod 7, "0#")
-                            TemperatureTimers.StationaryH.Text = Format(Result2, "0#")
-                            TemperatureTimers.StationaryM.Text = Format(B3, "0#")
-                            TemperatureTimers.StationaryS.Text = Format((B4), "0#")
+                            TemperatureTimers.StationaryW.Text = Format(Days \ 7, "0#")
+                            TemperatureTimers.StationaryD.Text = Format(Days Mod 7, "0#")
+                            TemperatureTimers.StationaryH.Text = Format(Hours, "0#")
+                            TemperatureTimers.StationaryM.Text = Format(Minutes, "0#")
+                            TemperatureTimers.StationaryS.Text = Format((Seconds), "0#")
                         Case 12
-                            TemperatureTimers.WipingW.Text = Format(Result \ 7, "0#")
-                            TemperatureTimers.WipingD.Text = Format(Result Mod 7, "0#")
-                            TemperatureTimers.WipingH.Text = Format(Result2, "0#")
-                            TemperatureTimers.WipingM.Text = Format(B3, "0#")
-                            TemperatureTimers.WipingS.Text = Format((B4), "0#")
+                            TemperatureTimers.WipingW.Text = Format(Days \ 7, "0#")
+                            TemperatureTimers.WipingD.Text = Format(Days Mod 7, "0#")
+                            TemperatureTimers.WipingH.Text = Format(Hours, "0#")
+                            TemperatureTimers.WipingM.Text = Format(Minutes, "0#")
+                            TemperatureTimers.WipingS.Text = Format((Seconds), "0#")
                         Case 13
-                            TemperatureTimers.IRW.Text = Format(Result \ 7, "0#")
-                            TemperatureTimers.IRD.Text = Format(Result Mod 7, "0#")
-                            TemperatureTimers.IRH.Text = Format(Result2, "0#")
-                            TemperatureTimers.IRM.Text = Format(B3, "0#")
-                            TemperatureTimers.IRS.Text = Format((B4), "0#")
+                            TemperatureTimers.IRW.Text = Format(Days \ 7, "0#")
+                            TemperatureTimers.IRD.Text = Format(Days Mod 7, "0#")
+                            TemperatureTimers.IRH.Text = Format(Hours, "0#")
+                            TemperatureTimers.IRM.Text = Format(Minutes, "0#")
+                            TemperatureTimers.IRS.Text = Format((Seconds), "0#")
                     End Select
                 End If
-                Control = Control + 1
+                TimerNumber = TimerNumber + 1
 
-            Loop While Control <= 13
+            Loop While TimerNumber <= 13
 
         End Sub
 
