@@ -206,10 +206,10 @@ Module Pelco_P_MIC_500_Module
         ''' starts a reply (type 2). An idle 0xFF also starts a reply.
         ''' </summary>
         Public Sub ReceiveData(ByVal Receive As Byte) Implements Control.ReceiveData
-            Dim String1 As String
-            Dim postuff As Integer
-            postuff = 0
-            String1 = "" 'Clear reg string
+            Dim AddressDigits As String
+            Dim IdPosition As Integer
+            IdPosition = 0
+            AddressDigits = "" 'Clear reg string
             ' Logged before any framing, so every byte goes there, including the ones that return
             ' early below.
             Call Communications.Receive(CharToHex(Receive))
@@ -218,18 +218,18 @@ Module Pelco_P_MIC_500_Module
                     ' Boot lines that carry "ID is:" set the address box. Up to three characters
                     ' after the six-character marker are checked and only digits are kept. "ID
                     ' is:042" gives "042", and "ID is: 42" skips the space and gives "42".
-                    postuff = InStr(Response, "ID is:")
-                    If postuff > 0 Then
+                    IdPosition = InStr(Response, "ID is:")
+                    If IdPosition > 0 Then
                         Dim Index As Integer
                         For Index = 1 To 3
-                            If Mid(Response, postuff + 5 + Index, 1) Like "[0-9]" Then
-                                String1 = String1 + Mid(Response, postuff + 5 + Index, 1)
+                            If Mid(Response, IdPosition + 5 + Index, 1) Like "[0-9]" Then
+                                AddressDigits = AddressDigits + Mid(Response, IdPosition + 5 + Index, 1)
                             End If
                         Next Index
                         ' The display is cleared before the ID line is added below, so the line
                         ' with the ID starts a fresh boot display.
                         Camset.BootMessage.Text = ""
-                        Camset.CurrentAddress.Text = String1
+                        Camset.CurrentAddress.Text = AddressDigits
                     End If
                     Camset.BootMessage.Text = Camset.BootMessage.Text + Response + vbCrLf
                 End If

@@ -956,11 +956,11 @@ Public Class Panasonic_MIC_412
         Dim Hour As Integer
         Dim Minute As Integer
         Dim Second As Integer
-        Dim Tim As Byte
+        Dim TimerNumber As Byte
 
-        For Tim = 7 To 13
+        For TimerNumber = 7 To 13
 
-            Data = "0021F01:0022" + CharToHex(Tim) + "0"
+            Data = "0021F01:0022" + CharToHex(TimerNumber) + "0"
             Send(Data)
             If WaitForResponse(500, &H24) Then
                 Value = Val("&H" + Mid(Response, 27, 4))
@@ -968,7 +968,7 @@ Public Class Panasonic_MIC_412
                 Minute = Val("&H" + Mid(Response, 33, 2))
                 Second = Val("&H" + Mid(Response, 35, 2))
 
-                Select Case Tim
+                Select Case TimerNumber
 
                     Case 7
                         ' The count is split by 7 into the W and D fields, so 17 shows 02 and 03.
@@ -1021,7 +1021,7 @@ Public Class Panasonic_MIC_412
                         TemperatureTimers.IRS.Text = Format(Second, "0#")
                 End Select
             End If
-        Next Tim
+        Next TimerNumber
 
     End Sub
 
