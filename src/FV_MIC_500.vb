@@ -1080,26 +1080,26 @@ Module FV_MIC_500_Module
         ''' </summary>
         Public Sub SetCaptions(ByVal CaptionType As Byte, ByVal Caption As String) Implements Control.SetCaptions
             Dim LenHex, LocationHex, ColourHex As String
-            Dim To2, To3, To4 As String
+            Dim CharCode, MiddleColumn, RightColumn As String
             LocationHex = "0000"
             ColourHex = "00"
-            To2 = "00"
+            CharCode = "00"
             LenHex = CharToHex(CaptionType)
             ' Location
-            To3 = CharToHex(12 - Len(Caption) / 2)
-            ' To3, set just above, is the middle column: 12 minus half the caption length. To4 is
-            ' the right column: 24 minus the length. A six-character caption starts at column 9 in
+            MiddleColumn = CharToHex(12 - Len(Caption) / 2)
+            ' MiddleColumn, set just above, is 12 minus half the caption length, and RightColumn is
+            ' 24 minus the length. A six-character caption starts at column 9 in
             ' the middle and 18 on the right. Rows are 00, 05 and 0A for top, centre and bottom.
-            To4 = CharToHex(24 - Len(Caption))
+            RightColumn = CharToHex(24 - Len(Caption))
             If SettingsCaptions.CaptionLocationTopLeftRadio.Checked Then LocationHex = "0000"
-            If SettingsCaptions.CaptionLocationTopMiddleRadio.Checked Then LocationHex = "00" & To3
-            If SettingsCaptions.CaptionLocationTopRightRadio.Checked Then LocationHex = "00" & To4
+            If SettingsCaptions.CaptionLocationTopMiddleRadio.Checked Then LocationHex = "00" & MiddleColumn
+            If SettingsCaptions.CaptionLocationTopRightRadio.Checked Then LocationHex = "00" & RightColumn
             If SettingsCaptions.CaptionLocationCentreLeftRadio.Checked Then LocationHex = "0500"
-            If SettingsCaptions.CaptionLocationCentreMiddleRadio.Checked Then LocationHex = "05" & To3
-            If SettingsCaptions.CaptionLocationCentreRightRadio.Checked Then LocationHex = "05" & To4
+            If SettingsCaptions.CaptionLocationCentreMiddleRadio.Checked Then LocationHex = "05" & MiddleColumn
+            If SettingsCaptions.CaptionLocationCentreRightRadio.Checked Then LocationHex = "05" & RightColumn
             If SettingsCaptions.CaptionLocationBottomLeftRadio.Checked Then LocationHex = "0A00"
-            If SettingsCaptions.CaptionLocationBottomMiddleRadio.Checked Then LocationHex = "0A" & To3
-            If SettingsCaptions.CaptionLocationBottomRightRadio.Checked Then LocationHex = "0A" & To4
+            If SettingsCaptions.CaptionLocationBottomMiddleRadio.Checked Then LocationHex = "0A" & MiddleColumn
+            If SettingsCaptions.CaptionLocationBottomRightRadio.Checked Then LocationHex = "0A" & RightColumn
             ' Colours
             If SettingsCaptions.CaptionColourWhiteRadio.Checked Then ColourHex = "00"
             If SettingsCaptions.CaptionColourYellowRadio.Checked Then ColourHex = "01"
@@ -1109,40 +1109,40 @@ Module FV_MIC_500_Module
             If SettingsCaptions.CaptionColourGreenRadio.Checked Then ColourHex = "05"
             If SettingsCaptions.CaptionColourBlueRadio.Checked Then ColourHex = "06"
             ' Text
-            Dim Char1 As String = Nothing
+            Dim CaptionCodes As String = Nothing
             ' Letters A to Z map to 0 to 25. Digits 1 to 9 map to 30 to 38 (character code minus
             ' 19), and 0 follows at 39 (27 hex). Any character not listed is sent as the space
             ' code 1B.
             For I As Byte = 1 To Len(Caption)
                 If Mid$(Caption, I, 1) Like "[A-Z]" Then
-                    To2 = CharToHex(Asc(Mid$(Caption, I, 1)) - 65)
+                    CharCode = CharToHex(Asc(Mid$(Caption, I, 1)) - 65)
                 ElseIf Mid$(Caption, I, 1) Like "[1-9]" Then
-                    To2 = CharToHex(Asc(Mid$(Caption, I, 1)) - 19)
+                    CharCode = CharToHex(Asc(Mid$(Caption, I, 1)) - 19)
                 Else
                     Select Case Mid(Caption, I, 1)
-                        Case "0" : To2 = "27"
-                        Case " " : To2 = "1B"
-                        Case "-" : To2 = "4F"
-                        Case "/" : To2 = "4E"
-                        Case "." : To2 = "4C"
-                        Case "," : To2 = "4D"
-                        Case ":" : To2 = "4A"
-                        Case "'" : To2 = "4B"
-                        Case "?" : To2 = "1C"
-                        Case "!" : To2 = "1D"
-                        Case "&" : To2 = "1A"
-                        Case Else : To2 = "1B"
+                        Case "0" : CharCode = "27"
+                        Case " " : CharCode = "1B"
+                        Case "-" : CharCode = "4F"
+                        Case "/" : CharCode = "4E"
+                        Case "." : CharCode = "4C"
+                        Case "," : CharCode = "4D"
+                        Case ":" : CharCode = "4A"
+                        Case "'" : CharCode = "4B"
+                        Case "?" : CharCode = "1C"
+                        Case "!" : CharCode = "1D"
+                        Case "&" : CharCode = "1A"
+                        Case Else : CharCode = "1B"
                     End Select
                 End If
-                Char1 = Char1 & To2
+                CaptionCodes = CaptionCodes & CharCode
             Next I
             ' Fill with spaces to end
-            For I As Byte = Len(Char1) \ 2 To 20
+            For I As Byte = Len(CaptionCodes) \ 2 To 20
                 ' Pads with space codes so the text holds 21 codes: "GATE" is followed by 17
                 ' spaces. Captions longer than 21 characters are sent at their own length.
-                Char1 = Char1 & "1B"
+                CaptionCodes = CaptionCodes & "1B"
             Next
-            Data = "y" & LenHex & LocationHex & ColourHex & Char1
+            Data = "y" & LenHex & LocationHex & ColourHex & CaptionCodes
             Send(Data)
         End Sub
 

@@ -1035,7 +1035,7 @@ Public Class Panasonic_MIC_400
         Dim CaptionTypeString As String
         Dim CaptionLength As String
         Dim a As Byte
-        Dim IConvertString As String = "00"
+        Dim CharCode As String = "00"
         CaptionTypeString = Utils.CharToHex(CaptionType)
         ' This is the column that centres the caption on a 24-character line: 12 minus half the
         ' length, with CInt rounding halves to even. So 5 characters give 9.5, sent as 10, and 7
@@ -1070,38 +1070,38 @@ Public Class Panasonic_MIC_400
             If Mid(Caption, a, 1) Like "[A-Z]" Then
                 ' Letters A to Z map to 0 to 25. Digits 1 to 9 map to 30 to 38 (1E to 26 hex), and
                 ' "0" follows at 27 hex. Any character not listed becomes the space code 1B.
-                IConvertString = Utils.CharToHex(Asc(Mid(Caption, a, 1)) - 65)
+                CharCode = Utils.CharToHex(Asc(Mid(Caption, a, 1)) - 65)
             ElseIf Mid(Caption, a, 1) Like "[1-9]" Then
-                IConvertString = Utils.CharToHex(Asc(Mid(Caption, a, 1)) - 19)
+                CharCode = Utils.CharToHex(Asc(Mid(Caption, a, 1)) - 19)
             Else
                 Select Case Mid(Caption, a, 1)
                     Case "0"
-                        IConvertString = "27"
+                        CharCode = "27"
                     Case " "
-                        IConvertString = "1B"
+                        CharCode = "1B"
                     Case "-"
-                        IConvertString = "4F"
+                        CharCode = "4F"
                     Case "/"
-                        IConvertString = "4E"
+                        CharCode = "4E"
                     Case "."
-                        IConvertString = "4C"
+                        CharCode = "4C"
                     Case ","
-                        IConvertString = "4D"
+                        CharCode = "4D"
                     Case ":"
-                        IConvertString = "4A"
+                        CharCode = "4A"
                     Case Chr(39)
-                        IConvertString = "4B"
+                        CharCode = "4B"
                     Case "?"
-                        IConvertString = "1C"
+                        CharCode = "1C"
                     Case "!"
-                        IConvertString = "1D"
+                        CharCode = "1D"
                     Case "&"
-                        IConvertString = "1A"
+                        CharCode = "1A"
                     Case Else
-                        IConvertString = "1B" 'insert space on other chars
+                        CharCode = "1B" 'insert space on other chars
                 End Select
             End If
-            CaptionHex = CaptionHex + IConvertString
+            CaptionHex = CaptionHex + CharCode
         Next
         ' Pads with space codes from the current count up to index 20. This gives 21 codes for any
         ' caption of up to 20 characters, and an empty caption becomes 21 spaces. Longer captions
