@@ -214,11 +214,11 @@ Module IP
         Select Case Parity
             ' Parity is matched as the text "0", "1" or "2", with "1" and "2" swapped on the way
             ' out: "2" is sent as 1 and "1" as 2. Any other text leaves ParitySetting at 0.
-            Case CStr(0)
+            Case "0"
                 ParitySetting = 0
-            Case CStr(2)
+            Case "2"
                 ParitySetting = 1
-            Case CStr(1)
+            Case "1"
                 ParitySetting = 2
         End Select
 

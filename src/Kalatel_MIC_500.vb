@@ -1072,7 +1072,7 @@ Module Kalatel_MIC_500_Module
             End If
             If NewAddress > 254 Then
                 NewAddress = 1
-                MicSettings.NewAddress.Text = CStr(1)
+                MicSettings.NewAddress.Text = "1"
                 MsgBox("Address value too high, setting to 1", MsgBoxStyle.OkOnly, "Info")
             End If
             ' The new address goes as data nibbles, then test mode 5, the value of

@@ -1221,7 +1221,7 @@ Public Class Panasonic_MIC_400
         End If
         If NewAddress > 254 Then
             NewAddress = 1
-            MicSettings.NewAddress.Text = CStr(1)
+            MicSettings.NewAddress.Text = "1"
             MsgBox("Address value too high, setting to 1", MsgBoxStyle.OkOnly, "Info")
         End If
         Data = "0021F07:0022" + Utils.CharToHex(NewAddress) + "0"

@@ -1684,7 +1684,7 @@ Public Class Panasonic_MIC_412
                     Exit Sub
                 End If
                 If Val("&H" + CurrentCharacter) >= &H15 And Val("&H" + CurrentCharacter) <= &H7E Then
-                    Data = Data + CStr(Chr(Val("&H" + CurrentCharacter)))
+                    Data = Data + Chr(Val("&H" + CurrentCharacter))
                     CurrentCharacter = Nothing
                 Else
                     MsgBox("Invalid Hex Values", MsgBoxStyle.OkOnly, "Info")
@@ -1699,7 +1699,7 @@ Public Class Panasonic_MIC_412
             Exit Sub
         End If
         If Val("&H" + CurrentCharacter) >= &H15 And Val("&H" + CurrentCharacter) <= &H7E Then
-            Data = Data + CStr(Chr(Val("&H" + CurrentCharacter)))
+            Data = Data + Chr(Val("&H" + CurrentCharacter))
             CurrentCharacter = Nothing
             Send(Data)
         Else

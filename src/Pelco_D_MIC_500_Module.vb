@@ -1825,7 +1825,7 @@ Module Pelco_D_MIC_500_Module
             ' in the second frame. Example: 1000 gives 3 and 232. CByte throws OverflowException
             ' for values below 0 or at 65536 and above.
             ThermalCommand(&H15, CByte(Brightness \ 256))
-            ThermalCommand(CByte(CInt(Brightness Mod 256)), 0)
+            ThermalCommand(CByte(Brightness Mod 256), 0)
 
         End Sub
 

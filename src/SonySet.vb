@@ -231,7 +231,7 @@ Module SonySet
 
         SonySetCommandToStrings.OptionString = Nothing
         SonySetCommandToStrings.CommandString = Nothing
-        SonySetCommandToStrings.OptionValue = CInt(0)
+        SonySetCommandToStrings.OptionValue = 0
 
         SelectionNumber = 0
         For CommandNumber = 0 To SonySetTable.Tables("SonySet").Rows.Count - 1
@@ -285,7 +285,7 @@ Module SonySet
         'commmand not found in table
         SonySetCommandToStrings.OptionString = "N/A"
         SonySetCommandToStrings.CommandString = "Invalid"
-        SonySetCommandToStrings.OptionValue = CInt(0)
+        SonySetCommandToStrings.OptionValue = 0
 
     End Function
 

@@ -671,7 +671,7 @@ Public Class VCL_MIC_500
 		' Values above 254 become 1, both here and in the settings box.
 		If NewAddress > 254 Then
 			NewAddress = 1
-			MicSettings.NewAddress.Text = CStr(1)
+			MicSettings.NewAddress.Text = "1"
 			MsgBox("Address value too high, setting to 1", vbOKOnly, "Info")
 		End If
 		' Learn-preset 126 is sent twice, then a learn of the new address number. All three frames
