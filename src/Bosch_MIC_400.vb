@@ -1208,7 +1208,6 @@ Public Class Bosch_MIC_400
     ''' bytes), with 1 and shows a message. It returns True without checking for any reply.
     ''' </summary>
     Public Function ChangeAddress(ByVal NewAddress As Integer) As Boolean Implements Control.ChangeAddress
-        Dim WriteAddress As Boolean = False
         If NewAddress = 0 Or NewAddress > 16383 Then                'check if address is outside the available range
             If NewAddress = 0 Then MsgBox("Address value too low, setting to 1", , "Info") Else MsgBox("Address value too high, setting to 1", , "Info")
             NewAddress = 1                                          'If so set to 1
@@ -1221,8 +1220,7 @@ Public Class Bosch_MIC_400
         Camset.CurrentAddress.Text = Format(NewAddress)             'Change the Cam set address
         ' Aux 1 has the same number as Aux_Manual_Focus.
         SetAux(1, True)                                             'Set the address changing aux
-        WriteAddress = True                                         'indicate success
-        Return WriteAddress
+        Return True                                                 'indicate success
     End Function
 
     Public Sub ResetMic() Implements Control.ResetMic

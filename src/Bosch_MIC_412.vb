@@ -1320,7 +1320,6 @@ Module Bosch_MIC_412_Module
     Public Function ChangeAddress(ByVal NewAddress As Integer) As Boolean Implements Control.ChangeAddress
 
       Dim Block As MsgBoxResult
-      Dim Result As Boolean = False
 
       If NewAddress = 0 Then
         Block = MsgBox("Setting an address of zero will cause the camera to use its PCB SERIAL number as its new address", MsgBoxStyle.OkCancel, "Info")
@@ -1350,9 +1349,7 @@ Module Bosch_MIC_412_Module
       SetAux(1, True)
 
       ' No reply is checked: True is returned whenever the commands were sent.
-      Result = True
-
-      Return Result
+      Return True
 
     End Function
     Public Sub ResetMic() Implements Control.ResetMic

@@ -1374,7 +1374,6 @@ Module Panasonic_MIC_500_Module
         ''' Send keeps addressing the old number until that box is updated.
         ''' </summary>
         Public Function ChangeAddress(ByVal NewAddress As Integer) As Boolean Implements Control.ChangeAddress
-            Dim CommandSent As Boolean = False
             Dim Setup As MsgBoxResult
 
             If NewAddress = 0 Then
@@ -1391,8 +1390,7 @@ Module Panasonic_MIC_500_Module
             End If
             Data = "0021F07:0022" & CharToHex(NewAddress) & "0"
             Send(Data)
-            CommandSent = True
-            Return CommandSent
+            Return True
         End Function
 
         Public Sub ResetMic() Implements Control.ResetMic

@@ -1124,7 +1124,6 @@ Module Pelco_P_MIC_412_Module
         ''' </summary>
         Public Function ChangeAddress(ByVal NewAddress As Integer) As Boolean Implements Control.ChangeAddress
             Dim Result As MsgBoxResult
-            Dim Success As Boolean = False
 
             ' Zero is allowed only after the operator confirms. Cancelling returns False with
             ' nothing sent.
@@ -1147,9 +1146,7 @@ Module Pelco_P_MIC_412_Module
             LearnPreset(NewAddress)
 
             ' Once the learns are sent the result is True; no reply is read.
-            Success = True
-
-            Return Success
+            Return True
         End Function
 
         Public Sub ResetMic() Implements Control.ResetMic

@@ -88,11 +88,9 @@ Public Class Video
     ''' </summary>
     Protected Function GetLowWord(ByVal lParam As Long) As Long
         Dim strHex, strLowWord As String
-        Dim lngLowWord As Long
         strHex = "00000000" + Hex(lParam)
         strLowWord = strHex.Substring(strHex.Length - 8, 8)
-        lngLowWord = CLng("&H" + strLowWord.Substring(strLowWord.Length - 4, 4))
-        Return lngLowWord
+        Return CLng("&H" + strLowWord.Substring(strLowWord.Length - 4, 4))
     End Function
     ''' <summary>
     ''' Returns bits 16 to 31 as 0 to 65535, never negative. Example: &amp;H00C80064 gives
@@ -100,11 +98,9 @@ Public Class Video
     ''' </summary>
     Protected Function GetHighWord(ByVal lParam As Long) As Long
         Dim strHex, strHighWord As String
-        Dim lngHighWord As Long
         strHex = "00000000" + Hex(lParam)
         strHighWord = strHex.Substring(strHex.Length - 8, 8)
-        lngHighWord = CLng("&H" + strHighWord.Substring(0, 4))
-        Return lngHighWord
+        Return CLng("&H" + strHighWord.Substring(0, 4))
     End Function
 
     Private Sub MouseMoved(ByVal NewPosition As Point)
