@@ -128,9 +128,11 @@ Public Class OtherProtocolTests
     Public Sub KalatelCustomCommandGoesOutAsTyped()
         OnProgram(Sub()
                       Prepare(Fv500, Pages.CustomCommand, "Kalatel")
-                      Forms.DirectCommand.DirectCommandtext.Text = "41 42"
+                      ' A byte below 32 in it, so the camera stand-in takes it for another protocol's frame
+                      ' and keeps no setup menu line from it for later tests.
+                      Forms.DirectCommand.DirectCommandtext.Text = "15 42"
                       Forms.DirectCommand.SendDirectCommandButton.PerformClick()
-                      Assert.True(CameraLogged("<- raw: 4142"))
+                      Assert.True(CameraLogged("<- raw: 1542"))
                   End Sub)
     End Sub
 
