@@ -238,7 +238,7 @@ Public Class ResetAndExitTests
             Try
                 Copy.BeginOutputReadLine()
                 Copy.BeginErrorReadLine()
-                Dim Window As String = Split(XDoTool("search --sync --onlyvisible --name ""Software :: Cam-set""", Display), vbLf)(0)
+                Dim Window As String = ProgramWindow(Display)
                 XDoTool("mousemove --window " & Window & " 18 12 " & Steps.Replace("%1", Window), Display)
 
                 Assert.True(Copy.WaitForExit(15000), "The program did not end.")
@@ -248,6 +248,29 @@ Public Class ResetAndExitTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Gives the id of the program's window on Display once it shows. The program's own windows come
+    ''' and go while it starts, and xdotool search ends with BadWindow when one that it looks at goes
+    ''' away meanwhile, so a search that fails is tried again.
+    ''' </summary>
+    Private Shared Function ProgramWindow(ByVal Display As String) As String
+        Dim Start As New ProcessStartInfo("xdotool", "search --onlyvisible --name ""Software :: Cam-set""") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Dim Until As Date = Now.AddSeconds(60)
+        Dim Found As String
+
+        Start.EnvironmentVariables("DISPLAY") = Display
+        Do
+            Using Search As Process = Process.Start(Start)
+                Search.BeginErrorReadLine()
+                Found = Search.StandardOutput.ReadToEnd()
+                Search.WaitForExit()
+                If Search.ExitCode = 0 Then Return Split(Found, vbLf)(0)
+            End Using
+            Threading.Thread.Sleep(250)
+        Loop Until Now > Until
+        Throw New TimeoutException("The program's window did not show.")
+    End Function
 
     ''' <summary>
     ''' One setting in a settings file: group 2 is its value, groups 1 and 3 what comes before and
