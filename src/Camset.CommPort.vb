@@ -159,14 +159,15 @@ PortError:
     End Sub
 
     ''' <summary>
-    ''' This event runs off the UI thread. Invoke moves each read to the UI thread, once per byte
-    ''' waiting now, and each GotData call reads one COM byte.
+    ''' This event runs off the UI thread. BeginInvoke queues one read on the UI thread per byte
+    ''' waiting now and does not wait for it, so a port close on the UI thread, which waits for this
+    ''' thread, cannot deadlock. Each GotData call reads one COM byte if one is still waiting.
     ''' </summary>
     Private Sub SerialPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort.DataReceived
         Dim Count As Integer
 
         For Count = 1 To SerialPort.BytesToRead
-            Invoke(New EventHandler(AddressOf GotData))
+            BeginInvoke(New EventHandler(AddressOf GotData))
         Next Count
 
     End Sub
@@ -185,6 +186,7 @@ PortError:
         ' COM and IP pass one byte per call, which is dispatched below. USB reads a whole block
         ' and dispatches it inside the loop.
         If CommsConnection = 1 Then
+            If SerialPort.BytesToRead = 0 Then Exit Sub
             data = SerialPort.ReadByte
 
             DiscardData = True
