@@ -45,8 +45,10 @@ Public Class IPDeviceList
                 MsgBox("IP address in incorrect, ensure all values are numeric and there are characters in each box", , "Error")
                 Exit Sub
             End If
+        ElseIf IPDeviceGridView.SelectedRows.Count = 0 Then
+            MsgBox("No IP device selected, scan the network and select a device", , "Error")
+            Exit Sub
         Else
-            ' This expects at least one selected row in the grid.
             CurrentIPSettings.IPString = "service" + ":" + ServicePassword.Text + "@" + IPDeviceGridView.SelectedRows(0).Cells(0).Value.ToString
             ServicePassword.Text = ""
         End If

@@ -164,12 +164,13 @@ Public Class IPTests
     End Sub
 
     <Fact>
-    Public Sub AScanThatFindsNoEncoderSaysSo()
+    Public Sub AScanThatFindsNoEncoderAndASelectWithNoDeviceSaySo()
         Try
             OnProgram(Sub()
                           UseCamera("300/400/440", "FV")
                           Environment.SetEnvironmentVariable("CAMSET_ENCODERS", Nothing)
                           Dim Message As String = Nothing
+                          Dim SelectMessage As String = Nothing
                           InDialog(Sub() Forms.Camset.CommPortList.SelectedItem = "IP",
                                    Sub(Dialog)
                                        InDialog(Sub() Forms.IPDeviceList.ListIPDevicesButton.PerformClick(),
@@ -178,10 +179,17 @@ Public Class IPTests
                                                     PressButton(Box, "OK")
                                                 End Sub)
                                        Assert.Equal(0, Forms.IPDeviceList.IPDeviceGridView.Rows.Count)
+                                       InDialog(Sub() Forms.IPDeviceList.SelectIPDeviceButton.PerformClick(),
+                                                Sub(Box)
+                                                    SelectMessage = MessageText(Box)
+                                                    PressButton(Box, "OK")
+                                                End Sub)
+                                       Assert.True(Dialog.Visible)
                                        Forms.IPDeviceList.CancelIPDeviceButton.PerformClick()
                                    End Sub)
 
                           Assert.Contains("No Devices Found", Message)
+                          Assert.Contains("No IP device selected", SelectMessage)
                           Assert.Equal(0, CInt(Forms.Camset.CommsConnection))
                           UseCamera("300/400/440", "FV")
                       End Sub)
