@@ -1460,7 +1460,7 @@ Module Kalatel_MIC_400_Module
         Public Sub SetMicComms(ByVal BaudRate As String, ByVal Protocol As String) Implements Control.SetMicComms
             If BaudRate = "Toggle 9600/4800" Then
                 Data = "q80"
-                Send(1, 1)
+                Communications.Transmit(Data)
             End If
         End Sub
         Public Sub DownloadEEPROM(ByVal Filename As String) Implements Control.DownloadEEPROM

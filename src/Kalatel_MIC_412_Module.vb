@@ -1354,7 +1354,7 @@ Dim TiltSpeed As Integer
     Public Sub SetMicComms(ByVal BaudRate As String, ByVal Protocol As String) Implements Control.SetMicComms
         If BaudRate = "Toggle 9600/4800" Then
             Data = "q80"
-            Send(1, 1)
+            Communications.Transmit(Data)
         End If
 
 

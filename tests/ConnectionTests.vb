@@ -355,6 +355,29 @@ Public Class MicSettingsTests
                   End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The Kalatel 400 and 412 can only toggle their baud rate: the toggle goes out as its text,
+    ''' not as a move.
+    ''' </summary>
+    <Fact>
+    Public Sub KalatelBaudToggleReachesTheCamera()
+        OnProgram(Sub()
+                      For Each Model As String In New String() {"300/400/440", "412"}
+                          UseCamera(Model, "Kalatel")
+                          ClearCameraLog()
+                          InMicSettings(Sub()
+                                            Forms.MicSettings.MicBaudRateList.SelectedItem = "Toggle 9600/4800"
+                                            Forms.MicSettings.SetCommsButton.PerformClick()
+                                        End Sub)
+                          Assert.True(CameraLogged("<- raw: 713830"), Model)
+                          ' A Kalatel frame after the text, so the camera stand-in keeps no setup menu
+                          ' line from it for later tests.
+                          Forms.Camset.Protocol.StopMic()
+                      Next
+                      UseCamera("300/400/440", "FV")
+                  End Sub)
+    End Sub
+
     <Fact>
     Public Sub NewSiteGoesToTheMainWindowAndIsSaved()
         OnProgram(Sub()
