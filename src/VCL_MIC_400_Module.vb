@@ -549,8 +549,10 @@ Module VCL_MIC_400_Module
         Public Sub Send(ByVal Data As String)
             ' The address byte is address minus 1 plus 128, so address 1 sends Chr(128) and
             ' address 3 sends Chr(130). Camset.CurrentAddress is read on every frame, so it must
-            ' hold the unit's present address. The parameter shadows the Data field, so adding the
-            ' address here leaves the field without it.
+            ' hold the unit's present address. Address 128 sends Chr(255), the highest a byte holds,
+            ' so an address above 128 sends nothing. The parameter shadows the Data field, so adding
+            ' the address here leaves the field without it.
+            If Val(Camset.CurrentAddress.Text) > 128 Then Exit Sub
             Data = Chr(Val(Camset.CurrentAddress.Text) - 1 + 128) + Data
             Communications.Transmit(Data)
         End Sub 'Send
@@ -1296,9 +1298,10 @@ Module VCL_MIC_400_Module
                 Reply = MsgBox("Setting an address of zero will cause the camera to use its PCB SERIAL number as its new address", MsgBoxStyle.OkCancel, "Info")
                 If Reply = MsgBoxResult.Cancel Then Exit Function
             End If
-            ' 254 is the highest address accepted. Anything above it becomes 1, and the settings
-            ' box is updated to match. Negative values are not checked.
-            If NewAddress > 254 Then
+            ' 128 is the highest address accepted, the highest that Send can put in its address
+            ' byte. Anything above it becomes 1, and the settings box is updated to match. Negative
+            ' values are not checked.
+            If NewAddress > 128 Then
                 NewAddress = 1
                 MicSettings.NewAddress.Text = 1
                 MsgBox("Address value too high, setting to 1", vbOKOnly, "Info")

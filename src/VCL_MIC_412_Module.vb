@@ -468,8 +468,10 @@ Public Class VCL_MIC_412
 
         ' Every frame starts with one address byte, address - 1 + 128. Address 1 gives 128 and
         ' address 5 gives 132. An empty or non-numeric address box gives Val 0 and so byte 127.
+        ' Address 128 gives 255, the highest a byte holds, so an address above 128 sends nothing.
         ' Data here is a ByVal copy, so the class field Data keeps the command without the
         ' address.
+        If Val(Camset.CurrentAddress.Text) > 128 Then Exit Sub
         Data = Chr(Val(Camset.CurrentAddress.Text) - 1 + 128) & Data
         Call Communications.Transmit(Data)
 
@@ -1317,9 +1319,9 @@ Public Class VCL_MIC_412
             If Response = MsgBoxResult.Cancel Then Exit Function
         End If
 
-        ' Anything above 254 is replaced by 1. The settings box is updated to match, so the UI
-        ' shows what was sent.
-        If NewAddress > &HFE Then
+        ' Anything above 128, the highest address Send can put in its address byte, is replaced by
+        ' 1. The settings box is updated to match, so the UI shows what was sent.
+        If NewAddress > &H80 Then
             NewAddress = &H1
             MicSettings.NewAddress.Text = 1
             MsgBox("Address value too high, setting to 1", MsgBoxStyle.OkOnly, "Info")

@@ -317,8 +317,10 @@ Public Class VCL_MIC_500
 	Public Sub Send(ByVal Data As String)
 		' Every frame starts with the camera address plus 127, read from the main form's address
 		' box at send time. Address 1 gives &H80 and address 10 gives &H89. An empty or
-		' non-numeric box reads as 0 and gives &H7F. The Data parameter here hides the class field
-		' of the same name.
+		' non-numeric box reads as 0 and gives &H7F. Address 128 gives &HFF, the highest a byte
+		' holds, so an address above 128 sends nothing. The Data parameter here hides the class
+		' field of the same name.
+		If Val(Camset.CurrentAddress.Text) > 128 Then Exit Sub
 		Data = Chr(CInt(Val(Camset.CurrentAddress.Text) - 1 + 128)) & Data
 		Communications.Transmit(Data)
 	End Sub
@@ -668,8 +670,9 @@ Public Class VCL_MIC_500
 				GoTo Exit_ChangeAddress
 			End If
 		End If
-		' Values above 254 become 1, both here and in the settings box.
-		If NewAddress > 254 Then
+		' Values above 128, the highest address Send can put in its address byte, become 1, both
+		' here and in the settings box.
+		If NewAddress > 128 Then
 			NewAddress = 1
 			MicSettings.NewAddress.Text = "1"
 			MsgBox("Address value too high, setting to 1", vbOKOnly, "Info")

@@ -124,6 +124,32 @@ Public Class OtherProtocolTests
                   End Sub)
     End Sub
 
+    ''' <summary>
+    ''' VCL: the address + 127, then the command. 128 is the highest address that fits in the byte:
+    ''' above it nothing goes out, and a new address above it is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub VclPanGoesToTheAddressInTheBoxUpTo128()
+        OnProgram(Sub()
+                      For Each Model As String In New String() {Fv400, "412", Fv500}
+                          Prepare(Model, Pages.PTZ, "VCL")
+                          Try
+                              Forms.Camset.CurrentAddress.Text = "129"
+                              Press(Forms.PTZControls.LeftButton)
+                              Release(Forms.PTZControls.LeftButton)
+
+                              Forms.Camset.CurrentAddress.Text = "128"
+                              Press(Forms.PTZControls.LeftButton)
+                              Assert.True(CameraLogged("<- raw: FF4C"), Model)
+                              Release(Forms.PTZControls.LeftButton)
+                              Assert.Contains("too high", MessageBoxFrom(Sub() Forms.Camset.Protocol.ChangeAddress(200)))
+                          Finally
+                              Forms.Camset.CurrentAddress.Text = CStr(CameraAddress)
+                          End Try
+                      Next
+                  End Sub)
+    End Sub
+
     <Fact>
     Public Sub KalatelCustomCommandGoesOutAsTyped()
         OnProgram(Sub()
