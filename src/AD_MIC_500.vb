@@ -299,8 +299,9 @@ Module AD_MIC_500_Module
 
         Public Function CheckCS(ByVal Command As String) As Boolean
             ' Checks a received frame whose last character is its check byte, the XOR of all other
-            ' characters plus 0x80. Example: "A" and "B" give 0x41 Xor 0x42 = 0x03, plus 0x80 =
-            ' 0x83, so "AB" followed by 0x83 passes. This is a different scheme from the additive
+            ' characters plus 0x80, kept to one byte. Example: "A" and "B" give 0x41 Xor 0x42 = 0x03,
+            ' plus 0x80 = 0x83, so "AB" followed by 0x83 passes. Within a byte, adding 0x80 flips the
+            ' top bit, so an XOR of 0xC1 gives 0x41. This is a different scheme from the additive
             ' checksum Send appends to outgoing frames.
             Dim Index As Byte
             Dim CheckSum As Byte
@@ -309,7 +310,7 @@ Module AD_MIC_500_Module
             For Index = 1 To Len(Command) - 1
                 CheckSum = CheckSum Xor Asc(Mid(Command, Index, 1))
             Next Index
-            CheckSum = CheckSum + &H80
+            CheckSum = CheckSum Xor &H80
 
             If (CheckSum = Asc(Mid(Command, Len(Command), 1))) Then
                 CheckCS = True
