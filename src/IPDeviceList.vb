@@ -2,6 +2,8 @@ Public Class IPDeviceList
 
     Private Sub IPDeviceGridView_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles IPDeviceGridView.CellDoubleClick
 
+        ' A double click on the column headers has row -1.
+        If e.RowIndex < 0 Then Exit Sub
         CurrentIPSettings.IPString = IPDeviceGridView.Rows(e.RowIndex).Cells(0).Value.ToString
 
         DialogResult = Windows.Forms.DialogResult.OK
