@@ -431,9 +431,9 @@ No_File:
       Camset.Protocol.IR()
       Camset.Delay(1000)
       ' Val reads only the leading number, so "12abc" sends 12 and text with no leading digits
-      ' sends 0. A negative value is not sent, as on the thermal page.
+      ' sends 0. A negative value, or a contrast above 255, is not sent, as on the thermal page.
       If SettingsThermal.ThermalBrightnessButton.Enabled = True Then If SettingsThermal.ThermalBrightnessText.Text <> "" And Val(SettingsThermal.ThermalBrightnessText.Text) >= 0 Then Camset.Protocol.ThermalSetBrightness(CInt(Val(SettingsThermal.ThermalBrightnessText.Text)))
-      If SettingsThermal.ThermalContrastButton.Enabled = True Then If SettingsThermal.ThermalContrastText.Text <> "" And Val(SettingsThermal.ThermalContrastText.Text) >= 0 Then Camset.Protocol.ThermalSetContrast(CInt(Val(SettingsThermal.ThermalContrastText.Text)))
+      If SettingsThermal.ThermalContrastButton.Enabled = True Then If SettingsThermal.ThermalContrastText.Text <> "" And Val(SettingsThermal.ThermalContrastText.Text) >= 0 And Val(SettingsThermal.ThermalContrastText.Text) <= 255 Then Camset.Protocol.ThermalSetContrast(CInt(Val(SettingsThermal.ThermalContrastText.Text)))
       If SettingsThermal.ThermalAGCLogarithmicRadio.Enabled = True Then If SettingsThermal.ThermalAGCLogarithmicRadio.Checked = True Then Camset.Protocol.ThermalAGCModeLogarithmic()
       If SettingsThermal.ThermalAGCLinearRadio.Enabled = True Then If SettingsThermal.ThermalAGCLinearRadio.Checked = True Then Camset.Protocol.ThermalAGCModeLinear()
       If SettingsThermal.ThermalAGCManualRadio.Enabled = True Then If SettingsThermal.ThermalAGCManualRadio.Checked = True Then Camset.Protocol.ThermalAGCModeManual()

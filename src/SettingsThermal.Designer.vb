@@ -205,7 +205,7 @@ Partial Class SettingsThermal
         Me.Label24.Name = "Label24"
         Me.Label24.Size = New System.Drawing.Size(46, 13)
         Me.Label24.TabIndex = 2
-        Me.Label24.Text = "0 to 256"
+        Me.Label24.Text = "0 to 255"
         '
         'ThermalContrastButton
         '

@@ -130,8 +130,9 @@ Public Class SettingsThermal
         If IsNumeric(ThermalContrastText.Text) AndAlso Val(ThermalContrastText.Text) >= 0 Then
 
             ' IsNumeric has already accepted the whole text, so Val reads the full number. Negative
-            ' values are refused above; the upper limit from the "0 to 256" label is tested here.
-            If (Val(ThermalContrastText.Text)) <= 256 Then
+            ' values are refused above; the upper limit from the "0 to 255" label, the most one byte
+            ' holds, is tested here.
+            If (Val(ThermalContrastText.Text)) <= 255 Then
 
                 ' CInt rounds halves to even, so "128.5" is sent as 128 and "129.5" as 130.
                 Camset.Protocol.ThermalSetContrast(CInt(Val(ThermalContrastText.Text)))

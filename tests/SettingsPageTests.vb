@@ -312,10 +312,17 @@ Public Class CaptionsAndThermalTests
                           .ThermalContrastText.Text = "100"
                           .ThermalContrastButton.PerformClick()
                           Assert.True(CameraLogged("+140064"))
-                          .ThermalContrastText.Text = "300"
+                          .ThermalContrastText.Text = "256"
                           Assert.Equal("Contrast value too large", MessageBoxFrom(Sub() .ThermalContrastButton.PerformClick()))
                           .ThermalContrastText.Text = "-5"
                           Assert.Equal("Contrast value not valid", MessageBoxFrom(Sub() .ThermalContrastButton.PerformClick()))
+
+                          ' The default loader leaves out a contrast the page refuses.
+                          .ThermalContrastText.Text = "256"
+                          Forms.Camset.SwitchActiveForm(Pages.DefaultLoader)
+                          ClearCameraLog()
+                          Forms.DefaultLoader.SetCurrentSettingsToMicButton.PerformClick()
+                          Assert.False(CameraLogged("+1400"))
                           .ThermalContrastText.Text = "128"
                       End With
                   End Sub)
