@@ -2335,8 +2335,8 @@ Module FV_MIC_500_Module
             If WaitForResponse(Camset.DefaultWait, "]") Then
                 If Len(Mid(Response, 8, Len(Response) - 9)) > 2 Then
                     CurrentByte = Val("&H" & Mid(Response, 8, 2))
-                    If (CurrentByte And GET_MIC_SETTINGS_AUTO_IRIS) <> 0 Then AuxQuickStart.AutoIrisRadio.Checked = True Else AuxQuickStart.AutoIrisRadio.Checked = False
-                    If (CurrentByte And GET_MIC_SETTINGS_AUTO_FOCUS) <> 0 Then AuxQuickStart.AutoFocusRadio.Checked = True Else AuxQuickStart.AutoFocusRadio.Checked = False
+                    If (CurrentByte And GET_MIC_SETTINGS_AUTO_IRIS) <> 0 Then AuxQuickStart.AutoIrisRadio.Checked = True Else AuxQuickStart.ManualIrisRadio.Checked = True
+                    If (CurrentByte And GET_MIC_SETTINGS_AUTO_FOCUS) <> 0 Then AuxQuickStart.AutoFocusRadio.Checked = True Else AuxQuickStart.ManualFocusRadio.Checked = True
                     If (CurrentByte And GET_MIC_SETTINGS_PTZ_SCALE) <> 0 Then AuxQuickStart.PTZScaleCheck.Checked = True Else AuxQuickStart.PTZScaleCheck.Checked = False
                     If (CurrentByte And GET_MIC_SETTINGS_PAN_REVERSE) <> 0 Then SettingsControl.PanReverseOnRadio.Checked = True Else SettingsControl.PanReverseOffRadio.Checked = True
                     If (CurrentByte And GET_MIC_SETTINGS_TILT_REVERSE) <> 0 Then SettingsControl.TiltReverseOnRadio.Checked = True Else SettingsControl.TiltReverseOffRadio.Checked = True

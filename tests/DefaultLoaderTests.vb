@@ -18,6 +18,11 @@ Public Class DefaultLoaderTests
                       Forms.Camset.SwitchActiveForm(Pages.GeneralControl)
                       Forms.SettingsControl.WashwipeOnRadio.PerformClick()
                       Forms.SettingsControl.WashwipeOffRadio.Checked = True
+                      Forms.Camset.SwitchActiveForm(Pages.PTZ)
+                      Forms.AuxQuickStart.ManualIrisRadio.PerformClick()
+                      Forms.AuxQuickStart.ManualFocusRadio.PerformClick()
+                      Forms.AuxQuickStart.AutoIrisRadio.Checked = True
+                      Forms.AuxQuickStart.AutoFocusRadio.Checked = True
                       Forms.Camset.SwitchActiveForm(Pages.DefaultLoader)
                       ClearCameraLog()
 
@@ -25,6 +30,11 @@ Public Class DefaultLoaderTests
 
                       Assert.True(CameraLogged("-> ]"))
                       Assert.True(Forms.SettingsControl.WashwipeOnRadio.Checked)
+                      Assert.True(Forms.AuxQuickStart.ManualIrisRadio.Checked)
+                      Assert.True(Forms.AuxQuickStart.ManualFocusRadio.Checked)
+                      Forms.Camset.SwitchActiveForm(Pages.PTZ)
+                      Forms.AuxQuickStart.AutoIrisRadio.PerformClick()
+                      Forms.AuxQuickStart.AutoFocusRadio.PerformClick()
                       Forms.Camset.SwitchActiveForm(Pages.GeneralControl)
                       Forms.SettingsControl.WashwipeOffRadio.PerformClick()
                   End Sub)
